@@ -562,7 +562,7 @@ Public Class Account
                         ' bAdd is a flag, not a running sum. If a category is linked more than
                         ' once, or a group ID repeats, the transaction's amount is still added
                         ' only once.
-                        If transaction.CategoryID = GlobalObj.CatGroups.Item(catGroupIndx).Item(catLinkIndx) Then
+                        If transaction.CategoryID = GlobalObj.CatGroups.Item(catGroupIndx).CatLinkID(catLinkIndx) Then
                             If transaction.EntryDate.Date >= aStartDate.Date And transaction.EntryDate <= aEndDate.Date Then
                                 Select Case aType
                                     Case TransType.All

@@ -167,7 +167,7 @@ Imports System.Data.OleDb
         Dim iLoop As Integer, iLoop2 As Integer, iLoop3 As Integer
         For iLoop = 0 To List.Count - 1
             For iLoop2 = 0 To CType(List.Item(iLoop), Account).TransactionCount - 1
-                Dim lTransaction As Transaction = CType(List.Item(iLoop), Account).Item(iLoop2)
+                Dim lTransaction As Transaction = CType(List.Item(iLoop), Account).Transaction(iLoop2)
                 ' Both ends of the date range are inclusive.
                 If lTransaction.EntryDate >= aStartDate And lTransaction.EntryDate <= aEndDate Then
                     With lTransaction
@@ -179,7 +179,7 @@ Imports System.Data.OleDb
                         End If
                     End With
                     For iLoop3 = 0 To lTransaction.SplitCount - 1
-                        Dim lTransactionSplit As TransactionSplit = lTransaction.Item(iLoop3)
+                        Dim lTransactionSplit As TransactionSplit = lTransaction.Split(iLoop3)
                         If lTransactionSplit.CategoryID = aCategoryID Then
                             ' A split item carries the split's amount and comment, but the parent
                             ' transaction's ID, date, cheque number and status.
@@ -199,7 +199,7 @@ Imports System.Data.OleDb
         Dim iLoop As Integer, iLoop2 As Integer, iLoop3 As Integer, iLoop4 As Integer
         For iLoop = 0 To List.Count - 1
             For iLoop2 = 0 To CType(List.Item(iLoop), Account).TransactionCount - 1
-                Dim lTransaction As Transaction = CType(List.Item(iLoop), Account).Item(iLoop2)
+                Dim lTransaction As Transaction = CType(List.Item(iLoop), Account).Transaction(iLoop2)
                 If lTransaction.EntryDate >= aStartDate And lTransaction.EntryDate <= aEndDate Then
                     With lTransaction
                         'if cat is found in cat group, add to list
@@ -211,7 +211,7 @@ Imports System.Data.OleDb
                         Next
                     End With
                     For iLoop3 = 0 To lTransaction.SplitCount - 1
-                        Dim lTransactionSplit As TransactionSplit = lTransaction.Item(iLoop3)
+                        Dim lTransactionSplit As TransactionSplit = lTransaction.Split(iLoop3)
                         'if cat is found in cat group, add to list
                         For iLoop4 = 0 To GlobalObj.CatGroups(Format(aCategoryGroupID, "")).NumLinks - 1
                             If lTransactionSplit.CategoryID = GlobalObj.CatGroups(Format(aCategoryGroupID, ""))(iLoop4) Then
@@ -317,7 +317,7 @@ Imports System.Data.OleDb
 
         With aDatabase
             .AddTable(TABLENAME)
-            With aDatabase.Item(TABLENAME)
+            With aDatabase.Table(TABLENAME)
                 'add AccountID
                 .AddField("AccountID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("Title", DatabaseCreate.DbTable.FieldTypeStructure.aText, 30)
@@ -333,7 +333,7 @@ Imports System.Data.OleDb
             End With
 
             .AddTable(TRANSACTIONS_TABLENAME)
-            With aDatabase.Item(TRANSACTIONS_TABLENAME)
+            With aDatabase.Table(TRANSACTIONS_TABLENAME)
                 .AddField("TransactionID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("AccountID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("EntryDate", DatabaseCreate.DbTable.FieldTypeStructure.aDate, 0)
@@ -347,7 +347,7 @@ Imports System.Data.OleDb
             End With
 
             .AddTable(TRANSACTIONSPLITS_TABLENAME)
-            With aDatabase.Item(TRANSACTIONSPLITS_TABLENAME)
+            With aDatabase.Table(TRANSACTIONSPLITS_TABLENAME)
                 .AddField("TransactionID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("AccountID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("CategoryID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)

@@ -151,14 +151,14 @@ Public Class CatGroups
             'Create a new table called CategoryGroups
             .AddTable(TABLENAME)
             'Add all field names to the table
-            With .Item(TABLENAME)
+            With .Table(TABLENAME)
                 .AddField("CatGroupID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 ' Title holds up to 35 characters and Abbreviation up to 5.
                 .AddField("Title", DatabaseCreate.DbTable.FieldTypeStructure.aText, 35)
                 .AddField("Abbreviation", DatabaseCreate.DbTable.FieldTypeStructure.aText, 5)
             End With
             .AddTable("CategoryGroupLinks")
-            With .Item("CategoryGroupLinks")
+            With .Table("CategoryGroupLinks")
                 .AddField("CatGroupID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("CategoryID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
             End With
@@ -179,8 +179,7 @@ Public Class CatGroups
         Dim RetResult As Boolean = True
         'Connect to database
         With Database
-            .CurrentPassword = GlobalObj.MainApp.CurrentFilePassword
-            .CurrentFileName = CurrentDb
+            Database(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
             RetResult = DumpDataToDatabase(Database)
             .CloseDBConnection()
@@ -226,7 +225,7 @@ Public Class CatGroups
                     ' has no rows there.
                     For j = 0 To .NumLinks - 1
                         sSource(0) = .CatGroupID
-                        sSource(1) = CType(List.Item(i), CatGroup).Item(j)
+                        sSource(1) = CType(List.Item(i), CatGroup).CatLinkID(j)
                         aDbAccess.ExecuteNonQuery(aDbAccess.CreateSQLStatement("INSERT", "CategoryGroupLinks", sDestination, sSource, ""))
                     Next
                 End With
@@ -243,8 +242,7 @@ Public Class CatGroups
         Dim RetResult As Boolean = True
         'Connect to database
         With Database
-            .CurrentPassword = GlobalObj.MainApp.CurrentFilePassword
-            .CurrentFileName = CurrentDb
+            Database(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
             RetResult = LoadDataFromDatabase(Database)
             .CloseDBConnection()

@@ -153,9 +153,9 @@ Public Class Categories
         'Remove ID from transactions
         For lAcc = 0 To GlobalObj.Accounts.Count - 1
             For lTrans = 0 To GlobalObj.Accounts.Item(lAcc).TransactionCount - 1
-                If GlobalObj.Accounts.Item(lAcc).Item(lTrans).CategoryID = aCategoryID Then
+                If GlobalObj.Accounts.Item(lAcc).Transaction(lTrans).CategoryID = aCategoryID Then
                     ' Transactions that used the deleted category get ID 0.
-                    GlobalObj.Accounts.Item(lAcc).Item(lTrans).CategoryID = 0
+                    GlobalObj.Accounts.Item(lAcc).Transaction(lTrans).CategoryID = 0
                 End If
             Next
         Next
@@ -324,6 +324,7 @@ Public Class Categories
                     ' Counts down the contact numbers still to save. Only the last one is written
                     ' with dumps allowed, so that table is also written once.
                     GlobalObj.SuspendDatabaseDump = (lTotalContactNums > 0)
+                    CType(List.Item(c), Category).ContactNumObj(ic).RefID = CType(List.Item(c), Category).CategoryID
                     lContactNums.AddEditContactNum(CType(List.Item(c), Category).ContactNumObj(ic))
                 Next ic
             Next c

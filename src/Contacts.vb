@@ -357,7 +357,7 @@ End Class
             'Create a new table called TABLENAME
             .AddTable(TABLENAME)
             'Add all field names to the table
-            With .Item(TABLENAME)
+            With .Table(TABLENAME)
                 .AddField("RefType", DatabaseCreate.DbTable.FieldTypeStructure.aByte, 0)
                 .AddField("RefID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("Address1", DatabaseCreate.DbTable.FieldTypeStructure.aText, 25)
@@ -385,8 +385,7 @@ End Class
         Dim RetResult As Boolean = True
         'Connect to database
         With Database
-            .CurrentPassword = GlobalObj.MainApp.CurrentFilePassword
-            .CurrentFileName = CurrentDb
+            Database(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
             RetResult = DumpDataToDatabase(aRefType, Database)
             .CloseDBConnection()
@@ -614,7 +613,7 @@ End Class
             'Create a new table called ContactNums
             .AddTable("ContactNums")
             'Add all field names to the table
-            With .Item("ContactNums")
+            With .Table("ContactNums")
                 .AddField("RefType", DatabaseCreate.DbTable.FieldTypeStructure.aByte, 0)
                 .AddField("RefID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("ContactType", DatabaseCreate.DbTable.FieldTypeStructure.aText, 15)
@@ -634,8 +633,7 @@ End Class
         Dim RetResult As Boolean = True
         'Connect to database
         With Database
-            .CurrentPassword = GlobalObj.MainApp.CurrentFilePassword
-            .CurrentFileName = CurrentDb
+            Database(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
             RetResult = DumpDataToDatabase(aRefType, Database)
             .CloseDBConnection()

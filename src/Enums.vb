@@ -113,6 +113,21 @@ Public Enum AccountStatus As Byte
     Closed
     Open
 End Enum
+
+''' <summary>
+''' The status of a transaction, held as a Byte: 1 is cleared, 0 is not.
+''' </summary>
+Public Enum TransactionStatuses As Byte
+    Reconciled = 1
+End Enum
+
+''' <summary>
+''' The column layouts of an account's transaction list (Account.CreateTransListDataSource).
+''' </summary>
+Public Enum TransBrowseLayoutEnum
+    ShowDepWith = 1
+    ShowNet
+End Enum
 #End Region
 
 #Region " ePeriodType "

@@ -319,7 +319,7 @@
 		If mFrequencyID <= 0 Then Return False
 
 		' Get the interval and the interval value from the frequency record
-		iInterval = GlobalObj.Frequencies(Format(mFrequencyID))(GlobalObj.STR_INTERVAL)
+		iInterval = GlobalObj.Frequencies(Format(mFrequencyID)).DateInt
 		iValue = GlobalObj.Frequencies(Format(mFrequencyID)).IntervalValue
 		' An IntervalValue of 0 is treated as 1 so the stepping loop below always advances.
 		If iValue = 0 Then iValue = 1
@@ -381,7 +381,7 @@
 		If Not IsNothing(mEndDate) Then dMaxValueDate = mEndDate
 		' An end date before 1900, such as an unset Date, is treated as no end date.
 		If dMaxValueDate.Year < 1900 Then dMaxValueDate = DateValue("1/1/3001")
-		If mFrequencyID = Freq.Once And (dNextTrans.Date <> mStartDate) Then	' If it is a one-only occurence and a one-only has already been
+		If mFrequencyID = Freq.OneOff And (dNextTrans.Date <> mStartDate) Then	' If it is a one-only occurence and a one-only has already been
 			' entered, it shouldn't happen again.
 			TransOK = False
 		ElseIf dNextTrans.Date <= mLastCalcDate.Date Then ' Check that the next trans date is after the last calc date

@@ -92,7 +92,7 @@ Imports System.Windows.Forms
                 Remove(i)
             Else
                 For j = CType(List(i), RegularTransSeries).NumExceptions - 1 To 0 Step -1
-                    If CType(List(i), RegularTransSeries).Exceptions(j).AccountID = aAccountID Then
+                    If CType(List(i), RegularTransSeries).Exception(j).AccountID = aAccountID Then
                         'The account exists in one of the exceptions, so remove just the exception.
                         CType(List(i), RegularTransSeries).ExceptionsCollection.Remove(j)
                     End If
@@ -321,7 +321,7 @@ Imports System.Windows.Forms
     Function AddTableDefinition(ByVal aDatabase As DatabaseCreate) As DatabaseCreate
         With aDatabase
             .AddTable(TABLENAME)
-            With .Item(TABLENAME)
+            With .Table(TABLENAME)
                 .AddField("RegularTransSeriesID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("AccountID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("CategoryID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
@@ -335,7 +335,7 @@ Imports System.Windows.Forms
                 .AddField("AutoEntryDays", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
             End With
             .AddTable(EXCEPTION_TABLENAME)
-            With .Item(EXCEPTION_TABLENAME)
+            With .Table(EXCEPTION_TABLENAME)
                 .AddField("RegularTransIndID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("RegularTransSeriesID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 .AddField("NewDate", DatabaseCreate.DbTable.FieldTypeStructure.aDate, 0)
@@ -361,8 +361,7 @@ Imports System.Windows.Forms
         aDbAccess = New clsAccessDatabase
         lDumped = True
         With aDbAccess
-            .DatabasePassword = GlobalObj.MainApp.CurrentFilePassword
-            .DatabaseName = CurrentDb
+            aDbAccess(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
             lDumped = DumpDataToDatabase(aDbAccess)
             .CloseDBConnection()
@@ -477,8 +476,7 @@ Imports System.Windows.Forms
         lClosedConn = True
         aDbAccess = New clsAccessDatabase
         With aDbAccess
-            .DatabasePassword = GlobalObj.MainApp.CurrentFilePassword
-            .DatabaseName = CurrentDb
+            aDbAccess(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
             lClosedConn = LoadDataFromDatabase(aDbAccess)
             .CloseDBConnection()

@@ -281,7 +281,7 @@ Public Class Bank
     ''' <remarks></remarks>
     Public ReadOnly Property ContactNum(ByVal index As Integer) As String
         Get
-            Return mContactNums.Item(index).ContactNum
+            Return mContactNums.Item(index).ContactNumber
         End Get
     End Property
     ''' <summary>
@@ -569,7 +569,7 @@ Public Class Banks
     Public Function AddTableDefinition(ByVal aDatabase As DatabaseCreate) As DatabaseCreate
         With aDatabase
             .AddTable(TABLENAME)
-            With .Item(TABLENAME)
+            With .Table(TABLENAME)
                 .AddField("BankID", DatabaseCreate.DbTable.FieldTypeStructure.aInteger, 0)
                 ' The length of 30 matches TITLE_MAX in Bank. Contact data lives in the
                 ' ContactDetails and ContactNums tables, keyed by RefType and RefID.
@@ -589,8 +589,7 @@ Public Class Banks
         Dim dba As New clsAccessDatabase
         Dim retval As Boolean = True
         With dba
-            .Password = GlobalObj.MainApp.CurrentFilePassword
-            .DatabaseLocation = CurrentDb
+            dba(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
             retval = DumpDataToDatabase(dba)
             .CloseDBConnection()
@@ -653,6 +652,7 @@ Public Class Banks
                         ' True, True, False.
                         lContactNumCounter -= 1
                         GlobalObj.SuspendDatabaseDump = (lContactNumCounter > 0)
+                        CType(List.Item(j), Bank).ContactNumObj(i).RefID = CType(List.Item(j), Bank).BankID
                         aContactNums.AddEditContactNum(CType(List.Item(j), Bank).ContactNumObj(i))
                     Next
                 Next
@@ -674,8 +674,7 @@ Public Class Banks
         Dim dba As New clsAccessDatabase
         Dim retval As Boolean = True
         With dba
-            .Password = GlobalObj.MainApp.CurrentFilePassword
-            .DatabaseLocation = CurrentDb
+            dba(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
             retval = LoadDataFromDatabase(dba)
             .CloseDBConnection()
@@ -1047,7 +1046,7 @@ Public Class Category
     ''' <remarks></remarks>
     Public ReadOnly Property ContactNum(ByVal index As Integer) As String
         Get
-            Return mContactNums.Item(index).ContactNum
+            Return mContactNums.Item(index).ContactNumber
         End Get
     End Property
     ''' <summary>

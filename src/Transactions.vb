@@ -212,8 +212,7 @@ Public Class Transactions
         RetVal = True
 
         With aDbAccess
-            .CurrentDatabase = GlobalObj.MainApp.CurrentFilePassword
-            .DatabasePath = CurrentDb
+            aDbAccess(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
 
             SQLStatement = "DELETE * FROM " & TABLENAME & " WHERE TransactionID=" & aTransID & " AND AccountID=" & aAccountID
@@ -274,8 +273,7 @@ Public Class Transactions
         RetVal = True
 
         With aDbAccess
-            .CurrentDatabase = GlobalObj.MainApp.CurrentFilePassword
-            .DatabasePath = CurrentDb
+            aDbAccess(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
 
             .OpenDBConnection()
             If UpdateRecord = True Then
@@ -301,9 +299,9 @@ Public Class Transactions
 
             ' With zero splits, the delete above leaves this transaction with no split rows.
             For C1 = 0 To aTransaction.SplitCount - 1
-                SField(2) = aTransaction.Item(C1).CategoryID
-                SField(3) = aTransaction.Item(C1).Amount
-                SField(4) = """" & Replace(aTransaction.Item(C1).Comment, """", """""") & """"
+                SField(2) = aTransaction.Split(C1).CategoryID
+                SField(3) = aTransaction.Split(C1).Amount
+                SField(4) = """" & Replace(aTransaction.Split(C1).Comment, """", """""") & """"
                 .ExecuteNonQuery(.CreateSQLStatement("INSERT", TABLENAME_SPLITS, SAccessCols, SField))
             Next C1
 
@@ -327,8 +325,7 @@ Public Class Transactions
         RetVal = True
 
         With aDbAccess
-            .CurrentDatabase = GlobalObj.MainApp.CurrentFilePassword
-            .DatabasePath = CurrentDb
+            aDbAccess(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
 
             RetVal = DumpDataToDatabase(aDbAccess)
@@ -418,8 +415,7 @@ Public Class Transactions
         RetVal = True
 
         With aDbAccess
-            .CurrentDatabase = GlobalObj.MainApp.CurrentFilePassword
-            .DatabasePath = CurrentDb
+            aDbAccess(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
 
             .OpenDBConnection()
             ' Changes only TransStatus in the file. The in-memory entry is not touched here.

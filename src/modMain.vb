@@ -167,8 +167,8 @@ Module modMain
 		' The data version is stamped before the dump so a new file records the version that
 		' created it.
 		SystemFile.DataVersion = GlobalObj.MainApp.DataVersionNumber
-		' Dump the current System File to the database
-		Return SystemFile.DumpDataToDatabase("")
+		' Dump the System File to the new database
+		Return SystemFile.DumpDataToDatabase(aDbName)
 
 	End Function
 
@@ -186,14 +186,14 @@ Module modMain
 
 			' The test is case-insensitive under Option Compare Text. A name already in slots 1 to
 			' 3 is not removed, so it can be listed twice.
-			If .Item(0) <> sFilename Then
+			If .RecentFile(0) <> sFilename Then
 
 				' The list has four slots, 0 to 3. Each entry moves down one and the entry in slot
 				' 3 is dropped.
 				For i = 3 To 1 Step -1
-					.Item(i) = .Item(i - 1)
+					.RecentFile(i) = .RecentFile(i - 1)
 				Next
-				.Item(0) = sFilename
+				.RecentFile(0) = sFilename
 			End If
 
 			' Values are saved even when the list did not change.
@@ -301,9 +301,9 @@ Module modMain
 		With GlobalObj
 			' Accounts 1 to 3 use fixed IDs, which the transaction loops and regular payments look
 			' up by key.
-			.Accounts.AddEditAccount(1, "Current Account", 0, getRandomDecimal(-300, 300), "An example current account", AccountStatus.Live, 0, "CUR", NewBankIDS(0), "26526376", "12-38-67")
-			.Accounts.AddEditAccount(2, "Savings Account", 0, getRandomDecimal(-300, 300), "An example savings account", AccountStatus.Live, 0, "SAV", NewBankIDS(1), "57837634", "23-67-43")
-			.Accounts.AddEditAccount(3, "Investment Account", 0, getRandomDecimal(-300, 300), "An example investment account", AccountStatus.Live, 0, "INV", NewBankIDS(2), "45347684", "65-12-45")
+			.Accounts.AddEditAccount(1, "Current Account", 0, getRandomDecimal(-300, 300), "An example current account", AccountStatus.Open, 0, "CUR", NewBankIDS(0), "26526376", "12-38-67")
+			.Accounts.AddEditAccount(2, "Savings Account", 0, getRandomDecimal(-300, 300), "An example savings account", AccountStatus.Open, 0, "SAV", NewBankIDS(1), "57837634", "23-67-43")
+			.Accounts.AddEditAccount(3, "Investment Account", 0, getRandomDecimal(-300, 300), "An example investment account", AccountStatus.Open, 0, "INV", NewBankIDS(2), "45347684", "65-12-45")
 
 			.Categories.AddEditCategory(1, "Cash Withdrawal")
 			' Category 1 is looked up by its string key to mark it as a quick category.
@@ -390,7 +390,7 @@ Module modMain
 
 			' ADD REGULAR TRANSACTIONS TO CURRENT ACCOUNT
 
-			Dim aTSE As New RegularTransSeries(0, 1, 22, DateValue("28/01/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.ThreeMonthly, 1856.65, -1)
+			Dim aTSE As New RegularTransSeries(0, 1, 22, DateValue("28/01/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Quarterly, 1856.65, -1)
 			' The date strings are day-first and DateValue parses them with the current culture.
 			' 01/01/3001 serves as the end date. Positive amounts are income and negative ones are
 			' payments.
@@ -440,7 +440,7 @@ Module modMain
 			aTSE = New RegularTransSeries(0, AccID, .Categories.Item("RICS", True).CategoryID, DateValue("31/01/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Monthly, -41, -1)
 			.RegularTransSeries.AddEditTransSeries(aTSE)
 
-			aTSE = New RegularTransSeries(0, AccID, .Categories.Item("Child Tax Credit", True).CategoryID, DateValue("31/01/2006"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.ThreeMonthly, 41.84, -1)
+			aTSE = New RegularTransSeries(0, AccID, .Categories.Item("Child Tax Credit", True).CategoryID, DateValue("31/01/2006"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Quarterly, 41.84, -1)
 			.RegularTransSeries.AddEditTransSeries(aTSE)
 
 			aTSE = New RegularTransSeries(0, AccID, .Categories.Item("BBC", True).CategoryID, DateValue("01/01/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Monthly, -10.99, -1)
@@ -457,7 +457,7 @@ Module modMain
 			aTSE = New RegularTransSeries(0, AccID, .Categories.Item("Esure", True).CategoryID, DateValue("03/01/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Monthly, -14.52, -1)
 			.RegularTransSeries.AddEditTransSeries(aTSE)
 
-			aTSE = New RegularTransSeries(0, AccID, .Categories.Item("Halifax", True).CategoryID, DateValue("04/02/2006"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.ThreeMonthly, 800.0, -1)
+			aTSE = New RegularTransSeries(0, AccID, .Categories.Item("Halifax", True).CategoryID, DateValue("04/02/2006"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Quarterly, 800.0, -1)
 			.RegularTransSeries.AddEditTransSeries(aTSE)
 
 			aTSE = New RegularTransSeries(0, AccID, .Categories.Item("British Gas", True).CategoryID, DateValue("05/12/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "Electricity Supply", 0, Freq.Monthly, -48.5, -1)
