@@ -16,7 +16,7 @@ Partial Public Class MyZedPieChart
         With zg.GraphPane
 
             ' No axis fill, so only the pie and the pane background are drawn.
-            .AxisFill.Type = ZedGraph.FillType.None
+            .Chart.Fill.Type = ZedGraph.FillType.None
 
             .Legend.Position = ZedGraph.LegendPos.Float
             ' The legend's top-right corner sits 95% across and 5% down the pane.
@@ -38,15 +38,15 @@ Partial Public Class MyZedPieChart
 
     Public Property MyGraphTitle() As String
         Get
-            Return zg.GraphPane.Title
+            Return zg.GraphPane.Title.Text
         End Get
         Set(ByVal Value As String)
-            zg.GraphPane.Title = Value
+            zg.GraphPane.Title.Text = Value
         End Set
     End Property
 
     Public Sub MyBackgroundFill(ByVal aColor1 As Color, ByVal aColor2 As Color, ByVal aAngle As Single)
-        zg.GraphPane.PaneFill = New ZedGraph.Fill(aColor1, aColor2, aAngle)
+        zg.GraphPane.Fill = New ZedGraph.Fill(aColor1, aColor2, aAngle)
     End Sub
 
     ''' <summary>

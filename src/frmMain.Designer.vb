@@ -36,6 +36,8 @@ Partial Class frmMain
     Friend WithEvents mnuRecentFile3 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTransactions As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuColourScheme As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents panelTitle As System.Windows.Forms.Panel
     Friend WithEvents lblCurrentPage As System.Windows.Forms.Label
@@ -57,6 +59,8 @@ Partial Class frmMain
         Me.mnuRecentFile3 = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuSeparator3 = New System.Windows.Forms.ToolStripSeparator
         Me.mnuExit = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuView = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuTransactions = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuColourScheme = New System.Windows.Forms.ToolStripMenuItem
         Me.panelTitle = New System.Windows.Forms.Panel
         Me.lblCurrentPage = New System.Windows.Forms.Label
@@ -66,7 +70,7 @@ Partial Class frmMain
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuColourScheme})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuView, Me.mnuColourScheme})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(792, 24)
@@ -127,6 +131,18 @@ Partial Class frmMain
         '
         Me.mnuExit.Name = "mnuExit"
         Me.mnuExit.Text = "E&xit"
+        '
+        'mnuView
+        '
+        Me.mnuView.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTransactions})
+        Me.mnuView.Name = "mnuView"
+        Me.mnuView.Text = "&View"
+        '
+        'mnuTransactions
+        '
+        Me.mnuTransactions.Name = "mnuTransactions"
+        Me.mnuTransactions.Tag = "frmTrans"
+        Me.mnuTransactions.Text = "&Transactions"
         '
         'mnuColourScheme
         '

@@ -35,6 +35,7 @@ Public Class frmMain
 
         Me.Text = GlobalObj.MainApp.Title
         If lFileOpen Then Me.Text &= " - " & GlobalObj.MainApp.CurrentFileName
+        mnuView.Enabled = lFileOpen
         mnuSetPassword.Enabled = lFileOpen
         mnuRemovePassword.Enabled = lFileOpen
 
@@ -58,11 +59,16 @@ Public Class frmMain
         If Not ClosePage() Then Return
 
         Select Case aFormName
+            Case "frmTrans" : mCurrentPage = New frmTrans(0)
         End Select
 
         mCurrentPage.MdiParent = Me
         mCurrentPage.WindowState = FormWindowState.Maximized
         mCurrentPage.Show()
+    End Sub
+
+    Private Sub mnuView_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuView.DropDownItemClicked
+        OpenChildForm(e.ClickedItem.Tag, False, Now)
     End Sub
 
     ''' <summary>

@@ -310,9 +310,9 @@ Public Class frmProgrammer
                     .Comment = "Comment " & CStr(i)
                     ' ** make them mostly single, monthly or quarterly..
                     .FrequencyID = CreateRandomInteger(1, 9)
-                    ' A Freq.ChequeEntry series ends on its start date, replacing any end date
+                    ' A Freq.OneOff series ends on its start date, replacing any end date
                     ' picked above. NumPayments is left as chosen.
-                    If .FrequencyID = Freq.ChequeEntry Then .EndDate = .StartDate
+                    If .FrequencyID = Freq.OneOff Then .EndDate = .StartDate
                     .Amount = CreateRandomDecimal(-200, 400)
 
                     If (CreateRandomInteger(1, 5)) = 2 Then
@@ -369,39 +369,39 @@ Public Class frmProgrammer
         With GlobalObj
             ' DateValue(Now) keeps only today's date. The date strings here are day first, e.g.
             ' "28/01/2005", so they parse only under a day/month culture.
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("North Lanarkshire", True).CategoryID, DateValue("28/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -139, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("North Lanarkshire", True).CategoryID, DateValue("28/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -139, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("POMP Fees", True).CategoryID, DateValue("28/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -170, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("POMP Fees", True).CategoryID, DateValue("28/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -170, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("RICS", True).CategoryID, DateValue("31/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -41, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("RICS", True).CategoryID, DateValue("31/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -41, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
             MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Child Tax Credit", True).CategoryID, DateValue("31/01/2006"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.Monthly, 41.84, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("BBC", True).CategoryID, DateValue("01/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -10.99, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("BBC", True).CategoryID, DateValue("01/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -10.99, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Dentist Denplan", True).CategoryID, DateValue("01/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -28.24, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Dentist Denplan", True).CategoryID, DateValue("01/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -28.24, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Scottish Widows", True).CategoryID, DateValue("03/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -54.1, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Scottish Widows", True).CategoryID, DateValue("03/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -54.1, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Esure", True).CategoryID, DateValue("03/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -14.52, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Esure", True).CategoryID, DateValue("03/01/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -14.52, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
             MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Halifax", True).CategoryID, DateValue("04/02/2006"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.Monthly, 800, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("British Gas", True).CategoryID, DateValue("05/12/2005"), DateValue("01/01/3001"), DateValue(Now), "Electricity Supply", 0, Freq.SixMonthly, -48.5, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("British Gas", True).CategoryID, DateValue("05/12/2005"), DateValue("01/01/3001"), DateValue(Now), "Electricity Supply", 0, Freq.HalfYearly, -48.5, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("British Gas", True).CategoryID, DateValue("10/12/2005"), DateValue("01/01/3001"), DateValue(Now), "Gas Supply", 0, Freq.SixMonthly, -62, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("British Gas", True).CategoryID, DateValue("10/12/2005"), DateValue("01/01/3001"), DateValue(Now), "Gas Supply", 0, Freq.HalfYearly, -62, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Scottish Widows", True).CategoryID, DateValue("10/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -44.08, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Scottish Widows", True).CategoryID, DateValue("10/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -44.08, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("PlusNet Broadband", True).CategoryID, DateValue("11/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -18.99, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("PlusNet Broadband", True).CategoryID, DateValue("11/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -18.99, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Intelligent Finance", True).CategoryID, DateValue("16/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -380.78, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Intelligent Finance", True).CategoryID, DateValue("16/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -380.78, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("sky - Digital", True).CategoryID, DateValue("21/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -42.5, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("sky - Digital", True).CategoryID, DateValue("21/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -42.5, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("British Telecom", True).CategoryID, DateValue("24/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -46.5, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("British Telecom", True).CategoryID, DateValue("24/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -46.5, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Car - Insurance", True).CategoryID, DateValue("25/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -29.91, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Car - Insurance", True).CategoryID, DateValue("25/12/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -29.91, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
             MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("National Trust", True).CategoryID, DateValue("20/04/2005"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.Yearly, -54, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
@@ -435,7 +435,7 @@ Public Class frmProgrammer
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
             MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("North Lanarkshire", True).CategoryID, DateValue("15/08/2006"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.Monthly, 2176.28, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
-            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Visa & Mastercard", True).CategoryID, DateValue("16/08/2006"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.SixMonthly, -1000, -1)
+            MyRegSeries = New RegularTransSeries(0, iAccountID, .Categories.Item("Visa & Mastercard", True).CategoryID, DateValue("16/08/2006"), DateValue("01/01/3001"), DateValue(Now), "", 0, Freq.HalfYearly, -1000, -1)
             .RegularTransSeries.AddEditTransSeries(MyRegSeries)
 
             .SuspendDatabaseDump = False
@@ -568,9 +568,9 @@ Public Class frmProgrammer
 
         With MyZedPieChart1
             .MyGraphTitle = "My Graph Title"
-            .zg.GraphPane.FontSpec.IsItalic = True
-            .zg.GraphPane.FontSpec.Size = 24
-            .zg.GraphPane.FontSpec.Family = "Times"
+            .zg.GraphPane.Title.FontSpec.IsItalic = True
+            .zg.GraphPane.Title.FontSpec.Size = 24
+            .zg.GraphPane.Title.FontSpec.Family = "Times"
             .MyIsShowPointValues = True
 
             .MyBackgroundFill(Color.FromArgb(36, 141, 36), Color.FromArgb(141, 235, 141), 90)
@@ -713,7 +713,7 @@ Public Class frmProgrammer
 
                 If chkViewTrans.Checked Then
                     For j = 0 To MyAccount.TransactionCount - 1
-                        MyTransaction = MyAccount.Item(j)
+                        MyTransaction = MyAccount.Transaction(j)
                         AddNewLineToRTB("TransactionID = " & CStr(MyTransaction.TransactionID), 1)
                         AddNewLineToRTB("AccountID = " & CStr(GlobalObj.Accounts(i).AccountID), 1)
                         AddNewLineToRTB("EntryDate = " & MyTransaction.EntryDate.ToShortDateString, 1)

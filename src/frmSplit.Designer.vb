@@ -20,7 +20,7 @@ Partial Class frmSplit
     Friend WithEvents lblTitle As System.Windows.Forms.Label
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents btnOK As System.Windows.Forms.Button
-    Friend WithEvents DataGrid1 As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGrid1 As MyDataGrid
     Friend WithEvents lblTotalAmount As System.Windows.Forms.Label
     Friend WithEvents btnRemove As System.Windows.Forms.Button
 
@@ -30,7 +30,7 @@ Partial Class frmSplit
         Me.btnOK = New System.Windows.Forms.Button
         Me.lblTotalAmount = New System.Windows.Forms.Label
         Me.btnRemove = New System.Windows.Forms.Button
-        Me.DataGrid1 = New System.Windows.Forms.DataGrid
+        Me.DataGrid1 = New MyDataGrid
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -58,7 +58,6 @@ Partial Class frmSplit
         'btnOK
         '
         Me.btnOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOK.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnOK.Location = New System.Drawing.Point(16, 204)
         Me.btnOK.Name = "btnOK"

@@ -39,12 +39,12 @@ Public Class frmSplit
 
         'The color scheme...
         With GlobalObj.MainApp
-            Me.BackColor = .Colours(.CurrentColorScheme, ColourPositions.FormBack)
-            DataGrid1.BackColor = .Colours(.CurrentColorScheme, ColourPositions.FormBack)
-            DataGrid1.BackgroundColor = .Colours(.CurrentColorScheme, ColourPositions.FormBack)
-            DataGrid1.ParentRowsBackColor = .Colours(.CurrentColorScheme, ColourPositions.FormBack)
-            DataGrid1.HeaderBackColor = .Colours(.CurrentColorScheme, ColourPositions.FormBack)
-            DataGrid1.GridLineColor = .Colours(.CurrentColorScheme, ColourPositions.FormBack)
+            Me.BackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
+            DataGrid1.BackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
+            DataGrid1.BackgroundColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
+            DataGrid1.ParentRowsBackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
+            DataGrid1.HeaderBackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
+            DataGrid1.GridLineColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
         End With
 
         'hack because grid takes up full width of form so we shrink it, but the text style column should not be shrunk (at the moment)
@@ -88,7 +88,7 @@ Public Class frmSplit
         If mTrans.TransactionID > 0 Then
             ' Only a transaction that already exists (ID > 0) loads its splits, and the returned
             ' table replaces the empty one. A new transaction starts with no rows.
-            dt = GlobalObj.Accounts.Item(Format(aAccountID, "")).Item(Format(mTrans.TransactionID, "")).CreateSplitDataSource(dt)
+            dt = GlobalObj.Accounts.Item(Format(aAccountID, "")).Transaction(Format(mTrans.TransactionID, "")).CreateSplitDataSource(dt)
         End If
 
         dv = dt.DefaultView
@@ -116,11 +116,11 @@ Public Class frmSplit
         CGrid.AddColumn(TableStyle, ColumnStyle)
 
         With TableStyle
-            .AlternatingBackColor = GlobalObj.MainApp.Colours(GlobalObj.MainApp.CurrentColorScheme, ColourPositions.ListBackAlt)
-            .BackColor = GlobalObj.MainApp.Colours(GlobalObj.MainApp.CurrentColorScheme, ColourPositions.ListBackMain)
-            .HeaderBackColor = GlobalObj.MainApp.Colours(GlobalObj.MainApp.CurrentColorScheme, ColourPositions.FormBack)
-            .SelectionBackColor = GlobalObj.MainApp.Colours(GlobalObj.MainApp.CurrentColorScheme, ColourPositions.ListBackSelected)
-            .SelectionForeColor = GlobalObj.MainApp.Colours(GlobalObj.MainApp.CurrentColorScheme, ColourPositions.ListForeSelected)
+            .AlternatingBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.Grid1)
+            .BackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.Grid2)
+            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.MainBackground)
+            .SelectionBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.GridSelectedBack)
+            .SelectionForeColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.GridSelectedFore)
             .ForeColor = Color.Black
             .GridLineColor = Color.Black
             .HeaderForeColor = Color.Black
@@ -331,7 +331,7 @@ Public Class frmSplit
         Me.Close()
     End Sub
 
-    Private Sub DataGrid1_CellKeyPressed(ByVal keyData As System.Windows.Forms.Keys)
+    Private Sub DataGrid1_CellKeyPressed(ByVal keyData As System.Windows.Forms.Keys) Handles DataGrid1.CellKeyPressed
         ' Only edits in the Amount column can change the total.
         If ClickedColumnName = "Amount" Then
             UpdateTotalAndLabel()

@@ -287,11 +287,11 @@ Public Class frmTrans
         ' The info button only shows in programmer mode.
         btnTransInfoProgrammer.Visible = GlobalObj.MainApp.ProgrammerMode
         With GlobalObj.MainApp
-            Me.BackColor = .Item(.CurrentColorScheme, 21)
+            Me.BackColor = .SchemeColor(.CurrentColorScheme, 21)
             Call ColourPanel(panelList)
-            panelList.Style.ContainerStyle.BaseColor = .Item(.CurrentColorScheme, 0)
+            panelList.Style.ContainerStyle.BaseColor = .SchemeColor(.CurrentColorScheme, 0)
             Call ColourPanel(panelOptions)
-            panelOptions.Style.ContainerStyle.BaseColor = .Item(.CurrentColorScheme, 0)
+            panelOptions.Style.ContainerStyle.BaseColor = .SchemeColor(.CurrentColorScheme, 0)
         End With
         If mDisplayTransOnly = False Then
             mCurrentAccountID = GlobalObj.Accounts(0).AccountID
@@ -623,14 +623,14 @@ Public Class frmTrans
         Call CGrid.AddColumn(aTableStyle, aGridColumnStyle)
 
         With aTableStyle
-            .AlternatingBackColor = GlobalObj.MainApp.Item(GlobalObj.MainApp.CurrentColorScheme, 22)
-            .BackColor = GlobalObj.MainApp.Item(GlobalObj.MainApp.CurrentColorScheme, 23)
-            .HeaderBackColor = GlobalObj.MainApp.Item(GlobalObj.MainApp.CurrentColorScheme, 1)
-            .SelectionBackColor = GlobalObj.MainApp.Item(GlobalObj.MainApp.CurrentColorScheme, 24)
-            .SelectionForeColor = GlobalObj.MainApp.Item(GlobalObj.MainApp.CurrentColorScheme, 25)
+            .AlternatingBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 22)
+            .BackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 23)
+            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 1)
+            .SelectionBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 24)
+            .SelectionForeColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 25)
             .RowHeadersVisible = False
             .AllowSorting = False
-            .HeaderBackColor = GlobalObj.MainApp.Item(GlobalObj.MainApp.CurrentColorScheme, 9)
+            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 9)
             .HeaderForeColor = Color.White
         End With
         Call CGrid.SetGridStyle(DataGrid1, aDataTable, aTableStyle)
@@ -864,7 +864,7 @@ Public Class frmTrans
             RelatedTransaction.TransferTransID = mTransObj.TransactionID
 
             For i = 0 To mTransObj.SplitCount - 1
-                RelatedTransaction.AddSplit(mTransObj.Item(i).CategoryID, mTransObj.Item(i).Amount * -1, mTransObj.Item(i).Comment)
+                RelatedTransaction.AddSplit(mTransObj.Split(i).CategoryID, mTransObj.Split(i).Amount * -1, mTransObj.Split(i).Comment)
             Next
             RelatedTransID = GlobalObj.Accounts(Format(TransIDTo, "")).AddEditTransaction(RelatedTransaction)
             mTransObj.TransferTransID = RelatedTransID
@@ -1004,7 +1004,7 @@ Public Class frmTrans
             s &= "TransStatus = " & .TransStatus : s &= vbNewLine
             If .SplitCount > 0 Then
                 For i = 0 To .SplitCount - 1
-                    Split = .Item(i)
+                    Split = .Split(i)
                     s &= "     Amount = " & Split.Amount : s &= vbNewLine
                     s &= "     CategoryID = " & Split.CategoryID : s &= vbNewLine
                     s &= "     Comment = " & Split.Comment : s &= vbNewLine

@@ -27,77 +27,103 @@ Public Class FileTests
 
     <Fact>
     Public Sub NewFileIsAcceptedByOpen()
-        Dim lFileName As String = NewFileName()
-        Assert.Equal("", MainForm.NewMoneyFile(lFileName))
-        Assert.Equal("", MainForm.OpenMoneyFile(lFileName, ""))
-        Assert.Equal(lFileName, GlobalObj.MainApp.CurrentFileName)
+        UI.Run(Sub()
+            Dim lFileName As String = NewFileName()
+            Assert.Equal("", MainForm.NewMoneyFile(lFileName))
+            Assert.Equal("", MainForm.OpenMoneyFile(lFileName, ""))
+            Assert.Equal(lFileName, GlobalObj.MainApp.CurrentFileName)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub ExampleFileIsFilledAndComesBackFromTheRecentFiles()
-        GlobalObj.MainApp.ExampleFilenameAndPath = NewFileName()
-        Assert.Equal("", MainForm.CreateExampleFile())
-        Dim lSummary As String = Summary()
-        Assert.StartsWith("3 banks, 3 accounts, 23 categories, 8 groups, 6 series", lSummary)
-        Assert.InRange(GlobalObj.Accounts.TotalNumTransactions, 309, 320)
-        Assert.Equal(6, lSummary.Split(";"c).Length - 1)
+        UI.Run(Sub()
+            GlobalObj.MainApp.ExampleFilenameAndPath = NewFileName()
+            Assert.Equal("", MainForm.CreateExampleFile())
+            Dim lSummary As String = Summary()
+            Assert.StartsWith("3 banks, 3 accounts, 23 categories, 8 groups, 6 series", lSummary)
+            Assert.InRange(GlobalObj.Accounts.TotalNumTransactions, 309, 320)
+            Assert.Equal(6, lSummary.Split(";"c).Length - 1)
 
-        GlobalObj = New GlobalObject()
-        Assert.Equal("", MainForm.OpenMoneyFile(New RegistryValues(GlobalObj.MainApp.Title, False).RecentFile(0), ""))
-        Assert.Equal(lSummary, Summary())
+            GlobalObj = New GlobalObject()
+            Assert.Equal("", MainForm.OpenMoneyFile(New RegistryValues(GlobalObj.MainApp.Title, False).RecentFile(0), ""))
+            Assert.Equal(lSummary, Summary())
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub FileWithPasswordOpensOnlyWithIt()
-        Dim lFileName As String = NewFileName()
-        Assert.Equal("", MainForm.NewMoneyFile(lFileName))
-        Assert.NotEqual("", MainForm.SetFilePassword("abc"))
-        Assert.Equal("", MainForm.SetFilePassword("secret1"))
-        GlobalObj.Categories.AddEditCategory(0, "Rent")
+        UI.Run(Sub()
+            Dim lFileName As String = NewFileName()
+            Assert.Equal("", MainForm.NewMoneyFile(lFileName))
+            Assert.NotEqual("", MainForm.SetFilePassword("abc"))
+            Assert.Equal("", MainForm.SetFilePassword("secret1"))
+            GlobalObj.Categories.AddEditCategory(0, "Rent")
 
-        Assert.NotEqual("", MainForm.OpenMoneyFile(lFileName, ""))
-        Assert.NotEqual("", MainForm.OpenMoneyFile(lFileName, "wrong12"))
-        Assert.Equal("", MainForm.OpenMoneyFile(lFileName, "secret1"))
-        Assert.Equal("Rent", GlobalObj.Categories(0).Title)
+            Assert.NotEqual("", MainForm.OpenMoneyFile(lFileName, ""))
+            Assert.NotEqual("", MainForm.OpenMoneyFile(lFileName, "wrong12"))
+            Assert.Equal("", MainForm.OpenMoneyFile(lFileName, "secret1"))
+            Assert.Equal("Rent", GlobalObj.Categories(0).Title)
 
-        Assert.Equal("", MainForm.RemoveFilePassword())
-        Assert.Equal("", MainForm.OpenMoneyFile(lFileName, ""))
+            Assert.Equal("", MainForm.RemoveFilePassword())
+            Assert.Equal("", MainForm.OpenMoneyFile(lFileName, ""))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub FileThatIsNotTheProgramsIsRefused()
-        Dim lFileName As String = NewFileName()
-        Assert.Equal("", MainForm.NewMoneyFile(lFileName))
+        UI.Run(Sub()
+            Dim lFileName As String = NewFileName()
+            Assert.Equal("", MainForm.NewMoneyFile(lFileName))
 
-        Dim lTextFile As String = NewFileName(".txt")
-        File.WriteAllText(lTextFile, "Not a database")
-        Assert.NotEqual("", MainForm.OpenMoneyFile(lTextFile, ""))
+            Dim lTextFile As String = NewFileName(".txt")
+            File.WriteAllText(lTextFile, "Not a database")
+            Assert.NotEqual("", MainForm.OpenMoneyFile(lTextFile, ""))
 
-        Dim lOtherDatabase As New DatabaseCreate(NewFileName())
-        lOtherDatabase.AddTable("Other")
-        lOtherDatabase.Table("Other").AddField("Name", DatabaseCreate.DbTable.FieldTypeStructure.aText, 10)
-        Assert.True(lOtherDatabase.Create())
-        Assert.Contains("is not a", MainForm.OpenMoneyFile(lOtherDatabase.FileName, ""))
+            Dim lOtherDatabase As New DatabaseCreate(NewFileName())
+            lOtherDatabase.AddTable("Other")
+            lOtherDatabase.Table("Other").AddField("Name", DatabaseCreate.DbTable.FieldTypeStructure.aText, 10)
+            Assert.True(lOtherDatabase.Create())
+            Assert.Contains("is not a", MainForm.OpenMoneyFile(lOtherDatabase.FileName, ""))
 
-        Assert.Equal(lFileName, GlobalObj.MainApp.CurrentFileName)
+            Assert.Equal(lFileName, GlobalObj.MainApp.CurrentFileName)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub TextAndDatesComeBackAsTheyWereSaved()
-        Assert.Equal("", MainForm.NewMoneyFile(NewFileName()))
-        GlobalObj.Accounts.AddEditAccount(0, "Current ""A""", 0, 10.5D, "", AccountStatus.Open, 0, "CUR", 0, "", "")
-        GlobalObj.Accounts("1").Transactions.AddEditTransaction(New Transaction(1, 0, #3/25/2025#, -12.34D, "He said ""hi"", #1 'ok'", "DELETE * FROM", 0, 0, 0, 1))
+        UI.Run(Sub()
+            Assert.Equal("", MainForm.NewMoneyFile(NewFileName()))
+            GlobalObj.Accounts.AddEditAccount(0, "Current ""A""", 0, 10.5D, "", AccountStatus.Open, 0, "CUR", 0, "", "")
+            GlobalObj.Accounts("1").Transactions.AddEditTransaction(New Transaction(1, 0, #3/25/2025#, -12.34D, "He said ""hi"", #1 'ok'", "DELETE * FROM", 0, 0, 0, 1))
 
-        Assert.Equal("", MainForm.OpenMoneyFile(GlobalObj.MainApp.CurrentFileName, ""))
-        Assert.Equal("Current ""A""", GlobalObj.Accounts("1").Title)
-        Assert.Equal(10.5D, GlobalObj.Accounts("1").OpeningBalance)
-        With GlobalObj.Accounts("1").Transaction(0)
-            Assert.Equal(#3/25/2025#, .EntryDate)
-            Assert.Equal(-12.34D, .Amount)
-            Assert.Equal("He said ""hi"", #1 'ok'", .Comment)
-            Assert.Equal("DELETE * FROM", .ChequeNumber)
-            Assert.Equal(1, .TransStatus)
-        End With
+            Assert.Equal("", MainForm.OpenMoneyFile(GlobalObj.MainApp.CurrentFileName, ""))
+            Assert.Equal("Current ""A""", GlobalObj.Accounts("1").Title)
+            Assert.Equal(10.5D, GlobalObj.Accounts("1").OpeningBalance)
+            With GlobalObj.Accounts("1").Transaction(0)
+                Assert.Equal(#3/25/2025#, .EntryDate)
+                Assert.Equal(-12.34D, .Amount)
+                Assert.Equal("He said ""hi"", #1 'ok'", .Comment)
+                Assert.Equal("DELETE * FROM", .ChequeNumber)
+                Assert.Equal(1, .TransStatus)
+            End With
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ShowsOnePageAndKeepsAPageThatCancelsItsClosing()
+        UI.Run(Sub()
+            Dim lPage As frmTrans = UI.OpenExampleWithPage("frmTrans")
+            lPage.btnNew.PerformClick()
+            lPage.txtAmount.Text = "5"
+            UI.Answer(Sub() MainForm.OpenChildForm("frmTrans", False, Now), DialogResult.Cancel)
+            Assert.Same(lPage, MainForm.ActiveMdiChild)
+
+            UI.Answer(Sub() MainForm.OpenChildForm("frmTrans", False, Now), DialogResult.No)
+            Assert.True(lPage.IsDisposed)
+            Assert.Equal(1, MainForm.MdiChildren.Length)
+            Assert.Equal(FormWindowState.Maximized, MainForm.ActiveMdiChild.WindowState)
+        End Sub)
     End Sub
 
 End Class

@@ -9,8 +9,8 @@ Namespace PureComponents.NicePanel
 
     Public Enum BorderStyle
         None
-        Flat
-        Raised
+        Flat3D
+        Raised3D
     End Enum
 
     Public Enum CaptionAlign
@@ -43,11 +43,11 @@ Namespace PureComponents.NicePanel
         None
         Adressbook
         Chart
-        CitrusLeatherSmall
+        CitrusLeatherSmall16bit
         Document
         Piechart
         ReversePin
-        Settings
+        Settings32x32
         Systeminformation
     End Enum
 
@@ -86,7 +86,7 @@ Namespace PureComponents.NicePanel
         Public Property BackColor() As Color = SystemColors.Control
         Public Property BaseColor() As Color = Color.Transparent
         Public Property BorderColor() As Color = Color.Black
-        Public Property BorderStyle() As BorderStyle = BorderStyle.Flat
+        Public Property BorderStyle() As BorderStyle = BorderStyle.Flat3D
         Public Property CaptionAlign() As CaptionAlign
         Public Property FadeColor() As Color = SystemColors.Control
         Public Property FillStyle() As FillStyle
@@ -208,6 +208,7 @@ Namespace PureComponents.NicePanel
         Public Property OriginalFooterVisible() As Boolean
         Public Property OriginalHeight() As Integer
         Public Property Resizable() As Boolean
+        Public Property ShowChildFocus() As Boolean
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             Dim lContainer As ContainerStyle = mStyle.ContainerStyle

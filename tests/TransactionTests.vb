@@ -1,0 +1,262 @@
+Imports TheMoneyProgram
+
+Public Class TransactionTests
+
+    Private Shared Function Grid(ByVal aPage As frmTrans) As DataTable
+        Return CType(aPage.DataGrid1.DataSource, DataTable)
+    End Function
+
+    ''' <summary>
+    ''' Reopens the current file, as after Exit and a new start.
+    ''' </summary>
+    Private Shared Sub Reopen()
+        If MainForm.ActiveMdiChild IsNot Nothing Then MainForm.ActiveMdiChild.Close()
+        Assert.Equal("", MainForm.OpenMoneyFile(GlobalObj.MainApp.CurrentFileName, ""))
+    End Sub
+
+    ''' <summary>
+    ''' The grid row of the current account's transaction with this comment.
+    ''' </summary>
+    Private Shared Function RowOf(ByVal aPage As frmTrans, ByVal aComment As String) As Integer
+        For Each lTransaction As Transaction In GlobalObj.Accounts(aPage.panelList.HeaderText, True).Transactions
+            If lTransaction.Comment = aComment Then
+                For i As Integer = 0 To Grid(aPage).DefaultView.Count - 1
+                    If Grid(aPage).DefaultView(i)("Hidden_TransactionID") = lTransaction.TransactionID Then Return i
+                Next
+            End If
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>
+    ''' Types into the category box, as a user does, leaving no item selected.
+    ''' </summary>
+    Private Shared Sub TypeCategory(ByVal aPage As frmTrans, ByVal aCategory As String)
+        aPage.comCategory.SelectedIndex = -1
+        aPage.comCategory.SelectedIndex = -1
+        aPage.comCategory.Text = aCategory
+    End Sub
+
+    Private Shared Sub EnterNew(ByVal aPage As frmTrans, ByVal aAmount As String, ByVal aCategory As String, Optional ByVal aComment As String = "")
+        aPage.btnNew.PerformClick()
+        aPage.txtAmount.Text = aAmount
+        TypeCategory(aPage, aCategory)
+        aPage.txtComment.Text = aComment
+        aPage.btnEnter.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub ShowsAnAccountAndChangesTheAccountShown()
+        UI.Run(Sub()
+            Dim lPage As frmTrans = UI.OpenExampleWithPage("frmTrans")
+            Assert.Equal("Transactions", MainForm.lblCurrentPage.Text)
+            Assert.Equal(GlobalObj.Accounts(lPage.panelList.HeaderText, True).TransactionCount, Grid(lPage).Rows.Count)
+            Assert.Equal("Deposit", Grid(lPage).Columns(3).ColumnName)
+
+            For Each lTitle As String In New String() {"Savings Account", "Investment Account"}
+                Dim lAccount As Account = GlobalObj.Accounts(lTitle, True)
+                lPage.comAccounts.SelectedValue = lAccount.AccountID
+                lPage.btnView.PerformClick()
+                Assert.Equal(lTitle, lPage.panelList.HeaderText)
+                Assert.Equal(lAccount.TransactionCount, Grid(lPage).Rows.Count)
+                Assert.Equal(lAccount.AccountID, New RegistryValues(GlobalObj.MainApp.Title, False).CurrentAccountID)
+            Next
+
+            MainForm.OpenChildForm("frmTrans", False, Now)
+            Assert.Equal("Investment Account", CType(MainForm.ActiveMdiChild, frmTrans).panelList.HeaderText)
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AddsTransactionsAndCreatesATypedCategory()
+        UI.Run(Sub()
+            Dim lPage As frmTrans = UI.OpenExampleWithPage("frmTrans")
+            Dim lAccount As String = lPage.panelList.HeaderText
+            Dim lCount As Integer = Grid(lPage).Rows.Count
+            lPage.btnNew.PerformClick()
+            lPage.EntryDate.Value = #3/25/2026#
+            lPage.txtAmount.Text = "12.34"
+            TypeCategory(lPage, "Holiday Fund")
+            lPage.txtComment.Text = "Deposit for the trip"
+            lPage.txtNumber.Text = "000123"
+            lPage.btnEnter.PerformClick()
+            EnterNew(lPage, "20", "Wages")
+            Assert.Equal(lCount + 2, Grid(lPage).Rows.Count)
+
+            Reopen()
+            Dim lCategory As Category = GlobalObj.Categories("Holiday Fund", True)
+            Dim lAdded As Transaction = Nothing
+            For Each lTransaction As Transaction In GlobalObj.Accounts(lAccount, True).Transactions
+                If lTransaction.CategoryID = lCategory.CategoryID Then lAdded = lTransaction
+            Next
+            Assert.Equal(#3/25/2026#, lAdded.EntryDate)
+            Assert.Equal(-12.34D, lAdded.Amount)
+            Assert.Equal("Deposit for the trip", lAdded.Comment)
+            Assert.Equal("000123", lAdded.ChequeNumber)
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyAmountIsNotSaved()
+        UI.Run(Sub()
+            Dim lPage As frmTrans = UI.OpenExampleWithPage("frmTrans")
+            Dim lCount As Integer = Grid(lPage).Rows.Count
+            Dim lMessages As List(Of String) = UI.Answer(Sub() EnterNew(lPage, "", "Wages"), DialogResult.OK)
+            Assert.Equal({"Please enter an amount before saving."}, lMessages)
+            Assert.Equal(lCount, Grid(lPage).Rows.Count)
+            lPage.btnCancelEdit.PerformClick()
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditsClearsAndDeletesTransactions()
+        UI.Run(Sub()
+            Dim lPage As frmTrans = UI.OpenExampleWithPage("frmTrans")
+            Dim lAccount As String = lPage.panelList.HeaderText
+            EnterNew(lPage, "30", "Wages", "first")
+            EnterNew(lPage, "40", "Wages", "second")
+            UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "second"), 2)
+            UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "second"), 2)
+            Assert.True(lPage.btnEnter.Visible)
+            lPage.txtAmount.Text = "45.50"
+            lPage.btnEnter.PerformClick()
+
+            UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "first"), 0)
+            Assert.True(Grid(lPage).DefaultView(RowOf(lPage, "first"))("TransStatus"))
+            UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "second"), 2)
+            Assert.Equal("45.50", Grid(lPage).DefaultView(RowOf(lPage, "second"))("Withdrawal"))
+            Dim lMessages As List(Of String) = UI.Answer(Sub() UI.Raise(lPage.DataGrid1, "OnKeyUp", New KeyEventArgs(Keys.Delete)), DialogResult.Yes)
+            Assert.Equal({"Are you sure you want to delete this record?"}, lMessages)
+
+            Reopen()
+            Dim lComments As New List(Of String)
+            For Each lTransaction As Transaction In GlobalObj.Accounts(lAccount, True).Transactions
+                If lTransaction.Comment <> "" Then lComments.Add(lTransaction.Comment & " " & lTransaction.Amount & " " & lTransaction.TransStatus)
+            Next
+            Assert.Equal({"first -30 1"}, lComments)
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ABanknoteEntersItsAmountAndTheQuickCategory()
+        UI.Run(Sub()
+            Dim lPage As frmTrans = UI.OpenExampleWithPage("frmTrans")
+            lPage.btnNew.PerformClick()
+            UI.Raise(lPage.picNote50, "OnClick", EventArgs.Empty)
+            Assert.Equal("50.00", lPage.txtAmount.Text)
+            Assert.Equal("Cash Withdrawal", lPage.comCategory.Text)
+            UI.Raise(lPage.picNote200, "OnClick", EventArgs.Empty)
+            Assert.Equal("200.00", lPage.txtAmount.Text)
+            lPage.btnCancelEdit.PerformClick()
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ATransferMakesTheMatchingTransactionInTheOtherAccount()
+        UI.Run(Sub()
+            Dim lPage As frmTrans = UI.OpenExampleWithPage("frmTrans")
+            lPage.btnNew.PerformClick()
+            lPage.chkTransfer.Checked = True
+            lPage.comFrom.SelectedIndex = lPage.comTo.SelectedIndex
+            lPage.txtAmount.Text = "100"
+            Dim lMessages As List(Of String) = UI.Answer(Sub() lPage.btnEnter.PerformClick(), DialogResult.OK)
+            Assert.Equal({"You cannot transfer from and to the same account!"}, lMessages)
+
+            lPage.chkTransfer.Checked = True
+            lPage.txtAmount.Text = "100"
+            lPage.comFrom.SelectedIndex = lPage.comFrom.FindStringExact("Current Account")
+            lPage.comTo.SelectedIndex = lPage.comTo.FindStringExact("Savings Account")
+            lPage.txtComment.Text = "To savings"
+            lPage.btnEnter.PerformClick()
+
+            Reopen()
+            Dim lFrom As Transaction = Nothing, lTo As Transaction = Nothing
+            For Each lTransaction As Transaction In GlobalObj.Accounts("Current Account", True).Transactions
+                If lTransaction.Comment = "To savings" Then lFrom = lTransaction
+            Next
+            For Each lTransaction As Transaction In GlobalObj.Accounts("Savings Account", True).Transactions
+                If lTransaction.Comment = "To savings" Then lTo = lTransaction
+            Next
+            Assert.Equal(-100D, lFrom.Amount)
+            Assert.Equal(100D, lTo.Amount)
+            Assert.Equal(lTo.TransactionID, lFrom.TransferTransID)
+            Assert.Equal(lFrom.TransactionID, lTo.TransferTransID)
+            Assert.Equal(GlobalObj.Accounts("Savings Account", True).AccountID, lFrom.TransferAccountID)
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SplitsATransactionAmongCategories()
+        UI.Run(Sub()
+            Dim lPage As frmTrans = UI.OpenExampleWithPage("frmTrans")
+            Dim lAccount As String = lPage.panelList.HeaderText
+            Dim lTotals As New List(Of String)
+            Dim lMessages As New List(Of String)
+            Dim lSplit As frmSplit = Nothing
+            lPage.btnNew.PerformClick()
+            lPage.txtAmount.Text = "100"
+            UI.WithModal(Sub() lPage.btnSplit.PerformClick(),
+                         Sub(aForm)
+                             If TypeOf aForm Is frmMessage Then
+                                 lMessages.Add(CType(aForm, frmMessage).lblMessage.Text)
+                                 If lMessages.Count = 1 Then
+                                     CType(aForm, frmMessage).btnButton3.PerformClick()
+                                     UI.Later(AddressOf lSplit.btnOK.PerformClick)
+                                 Else
+                                     CType(aForm, frmMessage).btnButton2.PerformClick()
+                                 End If
+                                 Return
+                             End If
+                             lSplit = CType(aForm, frmSplit)
+                             Dim lRows As DataTable = CType(lSplit.DataGrid1.DataSource, DataTable)
+                             lRows.Rows.Add("Wages", "part one", "-60")
+                             lRows.Rows.Add("Car Tax", "part two", "0")
+                             UI.ClickCell(lSplit.DataGrid1, 1, 2)
+                             lTotals.Add(lSplit.lblTotalAmount.Text)
+                             lRows.Rows(1)("Amount") = "-30"
+                             UI.PressKey(lSplit.DataGrid1, Keys.D0)
+                             lTotals.Add(lSplit.lblTotalAmount.Text)
+                             lSplit.btnOK.PerformClick()
+                         End Sub)
+            Assert.Equal({"Total: -60.00", "Total: -90.00"}, lTotals)
+            Assert.Equal(2, lMessages.Count)
+            Assert.Contains("automatically adding a new uncategorised split entry with amount -10.00", lMessages(1))
+            lPage.txtComment.Text = "Split three ways"
+            lPage.btnEnter.PerformClick()
+
+            Reopen()
+            Dim lSplits As New List(Of String)
+            For Each lTransaction As Transaction In GlobalObj.Accounts(lAccount, True).Transactions
+                If lTransaction.Comment = "Split three ways" Then
+                    Assert.Equal(-1, lTransaction.CategoryID)
+                    Assert.Equal(-100D, lTransaction.Amount)
+                    For i As Integer = 0 To lTransaction.SplitCount - 1
+                        lSplits.Add(lTransaction.Split(i).CategoryID & " " & lTransaction.Split(i).Amount)
+                    Next
+                End If
+            Next
+            Assert.Equal({GlobalObj.Categories("Wages", True).CategoryID & " -60", GlobalObj.Categories("Car Tax", True).CategoryID & " -30", "0 -10"}, lSplits)
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EntersOneTransactionAsADialog()
+        UI.Run(Sub()
+            UI.OpenExample()
+            Dim lAccount As Account = GlobalObj.Accounts("Savings Account", True)
+            Dim lTransaction As New Transaction(lAccount.AccountID, 0, Today, 25D, "From the dialog", "", 0, 0, GlobalObj.Categories("Wages", True).CategoryID, 0)
+            Dim lResult As DialogResult
+            UI.WithModal(Sub() lResult = New frmTrans(lAccount.AccountID, lTransaction).ShowDialog(),
+                         Sub(aForm) CType(aForm, frmTrans).btnEnter.PerformClick())
+            Assert.Equal(DialogResult.OK, lResult)
+
+            Reopen()
+            Dim lFound As Integer = 0
+            For Each lSaved As Transaction In GlobalObj.Accounts("Savings Account", True).Transactions
+                If lSaved.Comment = "From the dialog" AndAlso lSaved.Amount = 25D Then lFound += 1
+            Next
+            Assert.Equal(1, lFound)
+        End Sub)
+    End Sub
+
+End Class

@@ -1,0 +1,136 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Threading
+Imports TheMoneyProgram
+
+''' <summary>
+''' Runs the tests on one thread, where the program's windows live, with the main window shown, and
+''' works the windows as a user does.
+''' </summary>
+Public Class UI
+
+    Private Shared ReadOnly mQueue As New BlockingCollection(Of Action)
+
+    Shared Sub New()
+        Dim lThread As New Thread(Sub()
+                                      For Each lAction As Action In mQueue.GetConsumingEnumerable()
+                                          lAction()
+                                      Next
+                                  End Sub)
+        lThread.IsBackground = True
+        lThread.SetApartmentState(ApartmentState.STA)
+        lThread.Start()
+    End Sub
+
+    Public Shared Sub Run(ByVal aTest As Action)
+        Dim lError As Exception = Nothing
+        Dim lDone As New ManualResetEventSlim
+        mQueue.Add(Sub()
+                       Try
+                           If Not MainForm.Visible Then MainForm.Show()
+                           aTest()
+                       Catch ex As Exception
+                           lError = ex
+                       Finally
+                           lDone.Set()
+                       End Try
+                   End Sub)
+        If Not lDone.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The test did not end: a window waits for an answer.")
+        If lError IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(lError).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' A new copy of the example file, open, with no page shown.
+    ''' </summary>
+    Public Shared Sub OpenExample()
+        If MainForm.ActiveMdiChild IsNot Nothing Then Answer(Sub() MainForm.ActiveMdiChild.Close(), DialogResult.No)
+        GlobalObj.MainApp.ExampleFilenameAndPath = FileTests.NewFileName()
+        Assert.Equal("", MainForm.CreateExampleFile())
+    End Sub
+
+    ''' <summary>
+    ''' A new copy of the example file, open, with the page named shown in the main window.
+    ''' </summary>
+    Public Shared Function OpenExampleWithPage(ByVal aFormName As String, Optional ByVal aDate As Date = Nothing) As Form
+        OpenExample()
+        MainForm.OpenChildForm(aFormName, False, aDate)
+        Application.DoEvents()
+        Return MainForm.ActiveMdiChild
+    End Function
+
+    ''' <summary>
+    ''' Runs aAction; each modal window that it opens is handed to aHandler once, after the
+    ''' window shows, to read and answer.
+    ''' </summary>
+    Public Shared Sub WithModal(ByVal aAction As Action, ByVal aHandler As Action(Of Form))
+        Dim lSeen As New List(Of Form)
+        Using lTimer As New System.Windows.Forms.Timer With {.Interval = 50}
+            AddHandler lTimer.Tick, Sub()
+                                        For Each lForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                            If lForm.Modal AndAlso lForm.Visible AndAlso Not lSeen.Contains(lForm) Then
+                                                lSeen.Add(lForm)
+                                                lForm.BeginInvoke(aHandler, lForm)
+                                            End If
+                                        Next
+                                    End Sub
+            lTimer.Start()
+            aAction()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Runs aAction once the window that is closing now has closed, as a user's next click does.
+    ''' </summary>
+    Public Shared Sub Later(ByVal aAction As Action)
+        Dim lTimer As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler lTimer.Tick, Sub()
+                                    lTimer.Dispose()
+                                    aAction()
+                                End Sub
+        lTimer.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Runs aAction, answers its message boxes in turn with aAnswers, and returns their texts.
+    ''' </summary>
+    Public Shared Function Answer(ByVal aAction As Action, ByVal ParamArray aAnswers() As DialogResult) As List(Of String)
+        Dim lTexts As New List(Of String)
+        WithModal(aAction, Sub(aForm)
+                               lTexts.Add(MessageText(aForm))
+                               aForm.DialogResult = aAnswers(lTexts.Count - 1)
+                           End Sub)
+        Return lTexts
+    End Function
+
+    Public Shared Function MessageText(ByVal aMessageBox As Form) As String
+        Return CStr(aMessageBox.GetType().GetProperty("UIAMessage", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(aMessageBox, Nothing))
+    End Function
+
+    ''' <summary>
+    ''' Calls a control's protected event method, such as OnMouseUp, as the window system does.
+    ''' </summary>
+    Public Shared Sub Raise(ByVal aControl As Control, ByVal aMethod As String, ByVal aArgs As EventArgs)
+        aControl.GetType().GetMethod(aMethod, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {aArgs.GetType()}, Nothing).Invoke(aControl, New Object() {aArgs})
+    End Sub
+
+    ''' <summary>
+    ''' Presses a key on a control that has the focus.
+    ''' </summary>
+    Public Shared Sub PressKey(ByVal aControl As Control, ByVal aKey As Keys)
+        aControl.GetType().GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(aControl, New Object() {New Message(), aKey})
+    End Sub
+
+    ''' <summary>
+    ''' Puts the mouse over a cell of the grid and releases the button there.
+    ''' </summary>
+    Public Shared Sub ClickCell(ByVal aGrid As DataGrid, ByVal aRow As Integer, ByVal aColumn As Integer)
+        aGrid.CurrentRowIndex = aRow
+        Application.DoEvents()
+        Dim lCell As Rectangle = aGrid.GetCellBounds(aRow, aColumn)
+        Dim lPoint As New Point(lCell.X + lCell.Width \ 2, lCell.Y + lCell.Height \ 2)
+        Cursor.Position = aGrid.PointToScreen(lPoint)
+        Application.DoEvents()
+        Raise(aGrid, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, lPoint.X, lPoint.Y, 0))
+    End Sub
+
+End Class
