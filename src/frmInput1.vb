@@ -172,11 +172,11 @@ Public Class frmInput1
         ChangesToSave = False
 
         With GlobalObj.MainApp
-            Me.BackColor = .Colour(CType(.CurrentColorScheme, ColourScheme), 21)
+            Me.BackColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), 21)
             Call ColourPanel(Me.NicePanelEntries)
             Call ColourPanel(Me.CurrentNicePanelEdit)
-            Me.ContactNumbers3.BackColor = .Colour(CType(.CurrentColorScheme, ColourScheme), 2)
-            Me.ContactNumbers3.PanelNumbers.BackColor = .Colour(CType(.CurrentColorScheme, ColourScheme), 2)
+            Me.ContactNumbers3.BackColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), 2)
+            Me.ContactNumbers3.PanelNumbers.BackColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), 2)
         End With
 
         Call ResetForm()
@@ -264,7 +264,8 @@ Public Class frmInput1
     End Sub
 
     Private Sub frmInput1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        If FormAlreadyPainted = False Then
+        ' Under Mono the form can paint before Load, which ends with SuppressEvents False.
+        If FormAlreadyPainted = False And SuppressEvents = False Then
             FormAlreadyPainted = True
             SuppressEvents = True
             ' Load selects the first entry with events suppressed, so the edit controls are first

@@ -38,6 +38,10 @@ Partial Class frmMain
     Friend WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuTransactions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBanks As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCategories As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAccounts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCatGroups As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuColourScheme As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents panelTitle As System.Windows.Forms.Panel
     Friend WithEvents lblCurrentPage As System.Windows.Forms.Label
@@ -61,6 +65,10 @@ Partial Class frmMain
         Me.mnuExit = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuView = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuTransactions = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuBanks = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuCategories = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuAccounts = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuCatGroups = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuColourScheme = New System.Windows.Forms.ToolStripMenuItem
         Me.panelTitle = New System.Windows.Forms.Panel
         Me.lblCurrentPage = New System.Windows.Forms.Label
@@ -134,7 +142,7 @@ Partial Class frmMain
         '
         'mnuView
         '
-        Me.mnuView.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTransactions})
+        Me.mnuView.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTransactions, Me.mnuBanks, Me.mnuCategories, Me.mnuAccounts, Me.mnuCatGroups})
         Me.mnuView.Name = "mnuView"
         Me.mnuView.Text = "&View"
         '
@@ -143,6 +151,30 @@ Partial Class frmMain
         Me.mnuTransactions.Name = "mnuTransactions"
         Me.mnuTransactions.Tag = "frmTrans"
         Me.mnuTransactions.Text = "&Transactions"
+        '
+        'mnuBanks
+        '
+        Me.mnuBanks.Name = "mnuBanks"
+        Me.mnuBanks.Tag = "Banks"
+        Me.mnuBanks.Text = "&Banks"
+        '
+        'mnuCategories
+        '
+        Me.mnuCategories.Name = "mnuCategories"
+        Me.mnuCategories.Tag = "Categories"
+        Me.mnuCategories.Text = "&Categories"
+        '
+        'mnuAccounts
+        '
+        Me.mnuAccounts.Name = "mnuAccounts"
+        Me.mnuAccounts.Tag = "Accounts"
+        Me.mnuAccounts.Text = "&Accounts"
+        '
+        'mnuCatGroups
+        '
+        Me.mnuCatGroups.Name = "mnuCatGroups"
+        Me.mnuCatGroups.Tag = "CatGroups"
+        Me.mnuCatGroups.Text = "Category &Groups"
         '
         'mnuColourScheme
         '

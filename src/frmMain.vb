@@ -60,6 +60,7 @@ Public Class frmMain
 
         Select Case aFormName
             Case "frmTrans" : mCurrentPage = New frmTrans(0)
+            Case "Banks", "Categories", "Accounts", "CatGroups" : mCurrentPage = New frmInput1([Enum].Parse(GetType(frmInput1.FormType), aFormName))
         End Select
 
         mCurrentPage.MdiParent = Me
@@ -133,10 +134,16 @@ Public Class frmMain
         Return OpenMoneyFile(aFileName, "")
     End Function
 
+    ''' <summary>
+    ''' The example data keeps its own IDs, which the collections do not count from, so the filled
+    ''' file is loaded again before anything is added to it.
+    ''' </summary>
     Public Function CreateExampleFile() As String
-        Dim lMessage As String = NewMoneyFile(GlobalObj.MainApp.ExampleFilenameAndPath)
-        If lMessage = "" Then FillCurrentFileWithExampleData()
-        Return lMessage
+        Dim lFileName As String = GlobalObj.MainApp.ExampleFilenameAndPath
+        Dim lMessage As String = NewMoneyFile(lFileName)
+        If lMessage <> "" Then Return lMessage
+        FillCurrentFileWithExampleData()
+        Return OpenMoneyFile(lFileName, "")
     End Function
 
     ''' <summary>

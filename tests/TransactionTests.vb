@@ -7,14 +7,6 @@ Public Class TransactionTests
     End Function
 
     ''' <summary>
-    ''' Reopens the current file, as after Exit and a new start.
-    ''' </summary>
-    Private Shared Sub Reopen()
-        If MainForm.ActiveMdiChild IsNot Nothing Then MainForm.ActiveMdiChild.Close()
-        Assert.Equal("", MainForm.OpenMoneyFile(GlobalObj.MainApp.CurrentFileName, ""))
-    End Sub
-
-    ''' <summary>
     ''' The grid row of the current account's transaction with this comment.
     ''' </summary>
     Private Shared Function RowOf(ByVal aPage As frmTrans, ByVal aComment As String) As Integer
@@ -83,7 +75,7 @@ Public Class TransactionTests
             EnterNew(lPage, "20", "Wages")
             Assert.Equal(lCount + 2, Grid(lPage).Rows.Count)
 
-            Reopen()
+            UI.Reopen()
             Dim lCategory As Category = GlobalObj.Categories("Holiday Fund", True)
             Dim lAdded As Transaction = Nothing
             For Each lTransaction As Transaction In GlobalObj.Accounts(lAccount, True).Transactions
@@ -128,7 +120,7 @@ Public Class TransactionTests
             Dim lMessages As List(Of String) = UI.Answer(Sub() UI.Raise(lPage.DataGrid1, "OnKeyUp", New KeyEventArgs(Keys.Delete)), DialogResult.Yes)
             Assert.Equal({"Are you sure you want to delete this record?"}, lMessages)
 
-            Reopen()
+            UI.Reopen()
             Dim lComments As New List(Of String)
             For Each lTransaction As Transaction In GlobalObj.Accounts(lAccount, True).Transactions
                 If lTransaction.Comment <> "" Then lComments.Add(lTransaction.Comment & " " & lTransaction.Amount & " " & lTransaction.TransStatus)
@@ -169,7 +161,7 @@ Public Class TransactionTests
             lPage.txtComment.Text = "To savings"
             lPage.btnEnter.PerformClick()
 
-            Reopen()
+            UI.Reopen()
             Dim lFrom As Transaction = Nothing, lTo As Transaction = Nothing
             For Each lTransaction As Transaction In GlobalObj.Accounts("Current Account", True).Transactions
                 If lTransaction.Comment = "To savings" Then lFrom = lTransaction
@@ -224,7 +216,7 @@ Public Class TransactionTests
             lPage.txtComment.Text = "Split three ways"
             lPage.btnEnter.PerformClick()
 
-            Reopen()
+            UI.Reopen()
             Dim lSplits As New List(Of String)
             For Each lTransaction As Transaction In GlobalObj.Accounts(lAccount, True).Transactions
                 If lTransaction.Comment = "Split three ways" Then
@@ -250,7 +242,7 @@ Public Class TransactionTests
                          Sub(aForm) CType(aForm, frmTrans).btnEnter.PerformClick())
             Assert.Equal(DialogResult.OK, lResult)
 
-            Reopen()
+            UI.Reopen()
             Dim lFound As Integer = 0
             For Each lSaved As Transaction In GlobalObj.Accounts("Savings Account", True).Transactions
                 If lSaved.Comment = "From the dialog" AndAlso lSaved.Amount = 25D Then lFound += 1

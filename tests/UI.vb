@@ -40,6 +40,15 @@ Public Class UI
     End Sub
 
     ''' <summary>
+    ''' Closes the page shown, discarding its changes, and opens the current file again, as after
+    ''' Exit and a new start.
+    ''' </summary>
+    Public Shared Sub Reopen()
+        If MainForm.ActiveMdiChild IsNot Nothing Then Answer(Sub() MainForm.ActiveMdiChild.Close(), DialogResult.No)
+        Assert.Equal("", MainForm.OpenMoneyFile(GlobalObj.MainApp.CurrentFileName, ""))
+    End Sub
+
+    ''' <summary>
     ''' A new copy of the example file, open, with no page shown.
     ''' </summary>
     Public Shared Sub OpenExample()
