@@ -18,10 +18,11 @@ Public Class RegularTransIndColl
 
     Private Sub Add(ByVal aException As RegularTransInd)
         ' An ID of zero or below marks a new entry. The counter starts at 0 for each collection,
-        ' so the first generated ID is 1. A positive ID is kept as supplied.
+        ' so the first generated ID is 1. A positive ID is kept as supplied, and new IDs follow it.
         If aException.RegularTransIndID <= 0 Then
             aException.RegularTransIndID = getAndsetNextIncrementValue()
         End If
+        mLastIncrementValue = Math.Max(mLastIncrementValue, aException.RegularTransIndID)
         List.Add(aException)
     End Sub
 

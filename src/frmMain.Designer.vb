@@ -42,6 +42,8 @@ Partial Class frmMain
     Friend WithEvents mnuCategories As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuAccounts As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuCatGroups As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRegularTrans As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCalendar As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuColourScheme As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents panelTitle As System.Windows.Forms.Panel
     Friend WithEvents lblCurrentPage As System.Windows.Forms.Label
@@ -69,6 +71,8 @@ Partial Class frmMain
         Me.mnuCategories = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAccounts = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuCatGroups = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuRegularTrans = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuCalendar = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuColourScheme = New System.Windows.Forms.ToolStripMenuItem
         Me.panelTitle = New System.Windows.Forms.Panel
         Me.lblCurrentPage = New System.Windows.Forms.Label
@@ -142,7 +146,7 @@ Partial Class frmMain
         '
         'mnuView
         '
-        Me.mnuView.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTransactions, Me.mnuBanks, Me.mnuCategories, Me.mnuAccounts, Me.mnuCatGroups})
+        Me.mnuView.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTransactions, Me.mnuBanks, Me.mnuCategories, Me.mnuAccounts, Me.mnuCatGroups, Me.mnuRegularTrans, Me.mnuCalendar})
         Me.mnuView.Name = "mnuView"
         Me.mnuView.Text = "&View"
         '
@@ -175,6 +179,18 @@ Partial Class frmMain
         Me.mnuCatGroups.Name = "mnuCatGroups"
         Me.mnuCatGroups.Tag = "CatGroups"
         Me.mnuCatGroups.Text = "Category &Groups"
+        '
+        'mnuRegularTrans
+        '
+        Me.mnuRegularTrans.Name = "mnuRegularTrans"
+        Me.mnuRegularTrans.Tag = "frmRegularTrans"
+        Me.mnuRegularTrans.Text = "&Scheduled Transactions"
+        '
+        'mnuCalendar
+        '
+        Me.mnuCalendar.Name = "mnuCalendar"
+        Me.mnuCalendar.Tag = "frmCalendar"
+        Me.mnuCalendar.Text = "Ca&lendar"
         '
         'mnuColourScheme
         '

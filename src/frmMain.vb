@@ -61,6 +61,8 @@ Public Class frmMain
         Select Case aFormName
             Case "frmTrans" : mCurrentPage = New frmTrans(0)
             Case "Banks", "Categories", "Accounts", "CatGroups" : mCurrentPage = New frmInput1([Enum].Parse(GetType(frmInput1.FormType), aFormName))
+            Case "frmRegularTrans" : mCurrentPage = New frmRegularTrans(aDate)
+            Case "frmCalendar" : mCurrentPage = New frmCalendar()
         End Select
 
         mCurrentPage.MdiParent = Me
@@ -69,7 +71,7 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuView_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuView.DropDownItemClicked
-        OpenChildForm(e.ClickedItem.Tag, False, Now)
+        OpenChildForm(e.ClickedItem.Tag, False, Nothing)
     End Sub
 
     ''' <summary>

@@ -114,7 +114,7 @@ Partial Public Class frmRegularEntry
         txtComment.MaxLength = tmpTransSeries.MaximumCommentSize
         btnAmountType.ImageIndex = CInt(AmountImage.Withdrawal)
         With GlobalObj.MainApp
-            Me.BackColor = .ColourScheme(CType(.CurrentColorScheme, ColourScheme), ColourScheme_Elements.FormBackground)
+            Me.BackColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), MoneyColor.MainBackground)
         End With
 
         ColourPanel(panelSeries)
@@ -208,6 +208,7 @@ Partial Public Class frmRegularEntry
     Private Sub btnOKCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click, btnCancel.Click
         CancelClicked = (CType(sender, Button).Name = "btnCancel")
         If Not (CancelClicked) Then
+            If Not OKToSave() Then Exit Sub
             UpdateTransSeriesObject(False)
             ' This check runs after the controls are copied into the series. The dialog stays open
             ' so an account can still be chosen.
@@ -509,6 +510,8 @@ Partial Public Class frmRegularEntry
             MessageBox.Show("Sorry, you can't create an exception for a one-off payment.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         Else
+            panelSeries.Visible = False
+            panelException.Visible = True
             FillFutureDatesCombo()
             SwitchExceptionInputControls(False)
         End If
@@ -573,12 +576,10 @@ Partial Public Class frmRegularEntry
 #End Region ' Other Events
 
     Private Sub btnViewException_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnViewException.Click
-        panelSeries.Visible = False
-        panelException.Visible = True
+        Me.ChangeFromSeriesToException()
     End Sub
     Private Sub btnEditSeries_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEditSeries.Click
         panelSeries.Visible = True
         panelException.Visible = False
-        Me.ChangeFromSeriesToException()
     End Sub
 End Class

@@ -31,9 +31,9 @@ Public Class frmRegularTrans
 
         'Set fonts and colours here
         With GlobalObj.MainApp
-            Me.BackColor = .Item(CType(.CurrentColorScheme, ColourScheme), SCROLLWIDTH)
+            Me.BackColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), SCROLLWIDTH)
             ColourPanel(Me.NicePanel1)
-            Me.NicePanel1.Style.ContainerStyle.BaseColor = .Item(CType(.CurrentColorScheme, ColourScheme), 1)
+            Me.NicePanel1.Style.ContainerStyle.BaseColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), 1)
         End With
         MainForm.lblCurrentPage.Text = "Scheduled Transactions"
 
@@ -155,6 +155,7 @@ Public Class frmRegularTrans
             ' The series collection is looked up by the ID formatted as a string key, not by
             ' position.
             GlobalObj.RegularTransSeries.Item(Format$(Me.getRowSeriesID(Me.DataGrid1.CurrentRowIndex))).ExceptionsCollection.Remove(Format(Me.getRowIndID(Me.DataGrid1.CurrentRowIndex)))
+            GlobalObj.RegularTransSeries.DumpDataToDatabase("")
         ElseIf blnDeleteSeries Then
             'Remove the series
             GlobalObj.RegularTransSeries.Remove(Format(Me.getRowSeriesID(Me.DataGrid1.CurrentRowIndex)))
@@ -300,14 +301,14 @@ Public Class frmRegularTrans
         CGrid.AddColumn(ts, dg)
 
         With ts
-            .AlternatingBackColor = GlobalObj.MainApp.Item(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 22)
-            .BackColor = GlobalObj.MainApp.Item(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 23)
-            .HeaderBackColor = GlobalObj.MainApp.Item(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 1)
-            .SelectionBackColor = GlobalObj.MainApp.Item(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 24)
-            .SelectionForeColor = GlobalObj.MainApp.Item(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 25)
+            .AlternatingBackColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 22)
+            .BackColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 23)
+            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 1)
+            .SelectionBackColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 24)
+            .SelectionForeColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 25)
             .RowHeadersVisible = False
             .AllowSorting = False
-            .HeaderBackColor = GlobalObj.MainApp.Item(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 9)
+            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 9)
             .HeaderForeColor = Color.White
         End With
 

@@ -54,8 +54,7 @@ Public Class TransactionTests
                 Assert.Equal(lAccount.AccountID, New RegistryValues(GlobalObj.MainApp.Title, False).CurrentAccountID)
             Next
 
-            MainForm.OpenChildForm("frmTrans", False, Now)
-            Assert.Equal("Investment Account", CType(MainForm.ActiveMdiChild, frmTrans).panelList.HeaderText)
+            Assert.Equal("Investment Account", CType(UI.OpenPage("frmTrans"), frmTrans).panelList.HeaderText)
         End Sub)
     End Sub
 

@@ -60,8 +60,15 @@ Public Class UI
     ''' <summary>
     ''' A new copy of the example file, open, with the page named shown in the main window.
     ''' </summary>
-    Public Shared Function OpenExampleWithPage(ByVal aFormName As String, Optional ByVal aDate As Date = Nothing) As Form
+    Public Shared Function OpenExampleWithPage(ByVal aFormName As String) As Form
         OpenExample()
+        Return OpenPage(aFormName)
+    End Function
+
+    ''' <summary>
+    ''' Shows the page named in the main window, as its menu entry does, once it has loaded.
+    ''' </summary>
+    Public Shared Function OpenPage(ByVal aFormName As String, Optional ByVal aDate As Date = Nothing) As Form
         MainForm.OpenChildForm(aFormName, False, aDate)
         Application.DoEvents()
         Return MainForm.ActiveMdiChild

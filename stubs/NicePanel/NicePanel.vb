@@ -41,6 +41,7 @@ Namespace PureComponents.NicePanel
 
     Public Enum ImageClipArt
         None
+        [Default]
         Adressbook
         Chart
         CitrusLeatherSmall16bit
