@@ -37,15 +37,15 @@ Partial Public Class MyZedLineGraph
 
         SetupLineGraphLine()
 
-        zg.GraphPane.XAxis.ScaleAlign = ZedGraph.AlignP.Center
-        ' This AxisChange computes the automatic scale, so XAxis.Max below holds the computed
+        zg.GraphPane.XAxis.Scale.Align = ZedGraph.AlignP.Center
+        ' This AxisChange computes the automatic scale, so XAxis.Scale.Max below holds the computed
         ' value; it must stay before the next two lines.
         zg.GraphPane.AxisChange(zg.CreateGraphics)
 
         ' Fixed limits: for example an automatic Max of 12 becomes 11.5. ClearAllValuesAndCurves
         ' turns automatic scaling back on for the next data set.
-        zg.GraphPane.XAxis.Min = 2
-        zg.GraphPane.XAxis.Max = zg.GraphPane.XAxis.Max - 0.5
+        zg.GraphPane.XAxis.Scale.Min = 2
+        zg.GraphPane.XAxis.Scale.Max = zg.GraphPane.XAxis.Scale.Max - 0.5
 
         ' Recomputes the layout with the fixed limits before repainting.
         zg.AxisChange()
@@ -54,11 +54,11 @@ Partial Public Class MyZedLineGraph
     End Sub
 
     Public Sub MyMainGraphFill(ByVal aColor1 As Color, ByVal aColor2 As Color, ByVal aAngle As Single)
-        zg.GraphPane.AxisFill = New ZedGraph.Fill(aColor1, aColor2, aAngle)
+        zg.GraphPane.Chart.Fill = New ZedGraph.Fill(aColor1, aColor2, aAngle)
     End Sub
 
     Public Sub MyBackgroundFill(ByVal aColor1 As Color, ByVal aColor2 As Color, ByVal aAngle As Single)
-        zg.GraphPane.PaneFill = New ZedGraph.Fill(aColor1, aColor2, aAngle)
+        zg.GraphPane.Fill = New ZedGraph.Fill(aColor1, aColor2, aAngle)
     End Sub
 
     Public Sub MyCurrentLineFill(ByVal aColor1 As Color, ByVal aColor2 As Color, ByVal aAngle As Single)
@@ -67,45 +67,45 @@ Partial Public Class MyZedLineGraph
 
     Public Property MyXaxisTitle() As String
         Get
-            Return zg.GraphPane.XAxis.Title
+            Return zg.GraphPane.XAxis.Title.Text
         End Get
         Set(ByVal Value As String)
-            zg.GraphPane.XAxis.Title = Value
+            zg.GraphPane.XAxis.Title.Text = Value
         End Set
     End Property
 
     Public Property MyYaxisTitle() As String
         Get
-            Return zg.GraphPane.YAxis.Title
+            Return zg.GraphPane.YAxis.Title.Text
         End Get
         Set(ByVal Value As String)
-            zg.GraphPane.YAxis.Title = Value
+            zg.GraphPane.YAxis.Title.Text = Value
         End Set
     End Property
 
     Public Property MyGraphTitle() As String
         Get
-            Return zg.GraphPane.Title
+            Return zg.GraphPane.Title.Text
         End Get
         Set(ByVal Value As String)
-            zg.GraphPane.Title = Value
+            zg.GraphPane.Title.Text = Value
         End Set
     End Property
 
     Public Property MyXaxisGridColor() As Color
         Get
-            Return zg.GraphPane.XAxis.GridColor
+            Return zg.GraphPane.XAxis.MajorGrid.Color
         End Get
         Set(ByVal Value As Color)
-            zg.GraphPane.XAxis.GridColor = Value
+            zg.GraphPane.XAxis.MajorGrid.Color = Value
         End Set
     End Property
     Public Property MyYaxisGridColor() As Color
         Get
-            Return zg.GraphPane.YAxis.GridColor
+            Return zg.GraphPane.YAxis.MajorGrid.Color
         End Get
         Set(ByVal Value As Color)
-            zg.GraphPane.YAxis.GridColor = Value
+            zg.GraphPane.YAxis.MajorGrid.Color = Value
         End Set
     End Property
     Public WriteOnly Property MyGraphLineColor() As Color
@@ -146,8 +146,8 @@ Partial Public Class MyZedLineGraph
         'Clear the points from the LineGraphEntries
         mLineGraphEntries.Clear()
 
-        zg.GraphPane.XAxis.MinAuto = True
-        zg.GraphPane.XAxis.MaxAuto = True
+        zg.GraphPane.XAxis.Scale.MinAuto = True
+        zg.GraphPane.XAxis.Scale.MaxAuto = True
     End Sub
 
     ''' <summary>
@@ -163,7 +163,7 @@ Partial Public Class MyZedLineGraph
 
         With zg.GraphPane
             .XAxis.Type = ZedGraph.AxisType.Text
-            .XAxis.TextLabels = CType(mLineGraphEntries.getLabelArray, String())
+            .XAxis.Scale.TextLabels = CType(mLineGraphEntries.getLabelArray, String())
             ' With no x array ZedGraph places the points at ordinal positions 1, 2, 3 and so on,
             ' matching the text labels.
             aLineItem = .AddCurve("", Nothing, fValueArray, mGraphLineColor, ZedGraph.SymbolType.None)

@@ -37,8 +37,8 @@ Public Class frmDateRange
     ''' These act as open bounds. A from date at or below MinDate means no start, and a to date at
     ''' or above MaxDate means no end.
     ''' </summary>
-    Private MinDate As Date
-    Private MaxDate As Date
+    Private MinDate As Date = #1/1/1800#
+    Private MaxDate As Date = #1/1/4000#
 
     Private Sub frmDateRange_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Initialized As Boolean = False
@@ -225,11 +225,12 @@ Public Class frmDateRange
 
     ''' <summary>
     ''' The flag tells Closing whether to validate. Any other close leaves the stored dates
-    ''' untouched.
+    ''' untouched. The result is set here, not on the button: Mono closes a dialog the moment its
+    ''' result is set, which for the button's result came before this flag.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         OKButtonClosing = True
-        Me.Close()
+        Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

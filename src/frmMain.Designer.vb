@@ -44,6 +44,8 @@ Partial Class frmMain
     Friend WithEvents mnuCatGroups As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuRegularTrans As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuCalendar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBalance As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuReports As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuColourScheme As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents panelTitle As System.Windows.Forms.Panel
     Friend WithEvents lblCurrentPage As System.Windows.Forms.Label
@@ -73,6 +75,8 @@ Partial Class frmMain
         Me.mnuCatGroups = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuRegularTrans = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuCalendar = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuBalance = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuReports = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuColourScheme = New System.Windows.Forms.ToolStripMenuItem
         Me.panelTitle = New System.Windows.Forms.Panel
         Me.lblCurrentPage = New System.Windows.Forms.Label
@@ -146,7 +150,7 @@ Partial Class frmMain
         '
         'mnuView
         '
-        Me.mnuView.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTransactions, Me.mnuBanks, Me.mnuCategories, Me.mnuAccounts, Me.mnuCatGroups, Me.mnuRegularTrans, Me.mnuCalendar})
+        Me.mnuView.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTransactions, Me.mnuBanks, Me.mnuCategories, Me.mnuAccounts, Me.mnuCatGroups, Me.mnuRegularTrans, Me.mnuCalendar, Me.mnuBalance, Me.mnuReports})
         Me.mnuView.Name = "mnuView"
         Me.mnuView.Text = "&View"
         '
@@ -191,6 +195,18 @@ Partial Class frmMain
         Me.mnuCalendar.Name = "mnuCalendar"
         Me.mnuCalendar.Tag = "frmCalendar"
         Me.mnuCalendar.Text = "Ca&lendar"
+        '
+        'mnuBalance
+        '
+        Me.mnuBalance.Name = "mnuBalance"
+        Me.mnuBalance.Tag = "frmBalance"
+        Me.mnuBalance.Text = "&Future Balance"
+        '
+        'mnuReports
+        '
+        Me.mnuReports.Name = "mnuReports"
+        Me.mnuReports.Tag = "frmReports"
+        Me.mnuReports.Text = "&Reports"
         '
         'mnuColourScheme
         '

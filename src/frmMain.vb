@@ -63,6 +63,8 @@ Public Class frmMain
             Case "Banks", "Categories", "Accounts", "CatGroups" : mCurrentPage = New frmInput1([Enum].Parse(GetType(frmInput1.FormType), aFormName))
             Case "frmRegularTrans" : mCurrentPage = New frmRegularTrans(aDate)
             Case "frmCalendar" : mCurrentPage = New frmCalendar()
+            Case "frmBalance" : mCurrentPage = New frmBalance()
+            Case "frmReports" : mCurrentPage = New frmReports()
         End Select
 
         mCurrentPage.MdiParent = Me

@@ -277,9 +277,9 @@ Public Class frmReports
 
         With MyZedPieChart1
             .MyGraphTitle = GraphTitle
-            .zg.GraphPane.FontSpec.IsItalic = True
-            .zg.GraphPane.FontSpec.Size = 24
-            .zg.GraphPane.FontSpec.Family = "Times"
+            .zg.GraphPane.Title.FontSpec.IsItalic = True
+            .zg.GraphPane.Title.FontSpec.Size = 24
+            .zg.GraphPane.Title.FontSpec.Family = "Times"
 
 
             .MyIsShowPointValues = True
