@@ -209,7 +209,7 @@ Public Class Categories
         ' loop.
         GlobalObj.SuspendDatabaseDump = True
         Dim lNewCategory As Category
-        For i As Integer = 0 To aCatArray.GetUpperBound(0) - 1
+        For i As Integer = 0 To aCatArray.GetUpperBound(0)
             ' Names already present are skipped. This includes a repeat later in the same array,
             ' because the first copy has already been added.
             If Not CategoryNameAlreadyTaken(CStr(aCatArray(i)), -1) Then

@@ -171,7 +171,7 @@ Public Class QIF
     Public Sub ImportTransactions(ByVal CurrentAccount As String)
         'imports the transactions
         Dim i, AccountID As Integer, trn As Transaction
-        AccountID = GlobalObj.Accounts.Account(CurrentAccount, True).AccountID
+        AccountID = GlobalObj.Accounts.Item(CurrentAccount, True).AccountID
         ' Categories are created from every line of the file, not only this account's, so that the
         ' lookups below can find them.
         ReadAndSaveCategories(mQIFLines) 'create categories
@@ -185,8 +185,8 @@ Public Class QIF
             ElseIf CurrentLine.LineType = LineType.LineSeperator Then
                 'save transaction
                 trn = New Transaction(AccountID, 0, _
-                    TransStructure.EntryDate, TransStructure.Amount, TransStructure.Comment, TransStructure.Number, 0, 0, TransStructure.CategoryID, 0)
-                GlobalObj.Accounts.Account(CurrentAccount, True).AddEditTransaction(trn)
+                    TransStructure.EntryDate, TransStructure.Amount, TransStructure.Comment, TransStructure.Number, 0, 0, TransStructure.CategoryID, TransStructure.TransStatus)
+                GlobalObj.Accounts.Item(CurrentAccount, True).AddEditTransaction(trn)
                 ' ResetAllValues leaves CategoryID untouched. A record with no category (or payee)
                 ' line therefore keeps the previous record's category.
                 TransStructure.ResetAllValues()
@@ -205,19 +205,19 @@ Public Class QIF
                     Continue For
                 End If
                 ' A category title that is not found gives ID 0.
-                If GlobalObj.Categories.Category(CStr(CurrentLine.LineValue), True) Is Nothing Then
+                If GlobalObj.Categories.Item(CStr(CurrentLine.LineValue), True) Is Nothing Then
                     TransStructure.CategoryID = 0
                 Else
-                    TransStructure.CategoryID = GlobalObj.Categories.Category(CStr(CurrentLine.LineValue), True).CategoryID
+                    TransStructure.CategoryID = GlobalObj.Categories.Item(CStr(CurrentLine.LineValue), True).CategoryID
                 End If
             ElseIf CurrentLine.LineType = LineType.Payee Then
                 If mUseQIFpayeeForCategory = False Then
                     Continue For
                 End If
-                If GlobalObj.Categories.Category(CStr(CurrentLine.LineValue), True) Is Nothing Then
+                If GlobalObj.Categories.Item(CStr(CurrentLine.LineValue), True) Is Nothing Then
                     TransStructure.CategoryID = 0
                 Else
-                    TransStructure.CategoryID = GlobalObj.Categories.Category(CStr(CurrentLine.LineValue), True).CategoryID
+                    TransStructure.CategoryID = GlobalObj.Categories.Item(CStr(CurrentLine.LineValue), True).CategoryID
                 End If
             ElseIf CurrentLine.LineType = LineType.Comment Then
                 TransStructure.Comment = CType(CurrentLine.LineValue, String)
@@ -225,7 +225,7 @@ Public Class QIF
         Next
         ' A failed write raises system error 35. The transactions added above are not rolled back
         ' here.
-        If GlobalObj.Accounts.Account(CurrentAccount, True).Transactions.DumpDataToDatabase(GlobalObj.MainApp.CurrentFileName) = False Then
+        If GlobalObj.Accounts.Item(CurrentAccount, True).Transactions.DumpDataToDatabase(GlobalObj.MainApp.CurrentFileName) = False Then
             RaiseSystemError(Nothing, "35", "Sorry, there has been a system error, please try again.")
         End If
     End Sub
@@ -277,7 +277,7 @@ Public Class QIF
                 If firstAccount = True Then
                     ' This ID is used for every following transaction until the next account
                     ' block.
-                    ID = GlobalObj.Accounts.Account(AccountStructure.AccountName, True).AccountID
+                    ID = GlobalObj.Accounts.Item(AccountStructure.AccountName, True).AccountID
                     sAbbreviation = anAccount.getAccountAbbreviation(AccountStructure.AccountName)
                     anAccount = New Account(ID, AccountStructure.AccountName, 1, AccountStructure.OpeningBalance, "", 0, 0, sAbbreviation, 0, "", "")
                 Else
@@ -532,6 +532,7 @@ Public Class QIF
                 ' Both T and U lines carry the amount.
                 Case "T", "U" : mLineType = LineType.Amount
                 Case "C" : mLineType = LineType.TransStatus
+                Case "N" : mLineType = LineType.Number
                 Case "P" : mLineType = LineType.Payee
                 Case "L" : mLineType = LineType.Category
                 Case "M" : mLineType = LineType.Comment
@@ -597,6 +598,8 @@ Public Class QIF
                 Dim intDay As Integer = CInt(Val(stringArray(mDateFormat.IndexOf("0", 0))))
                 Dim intMonth As Integer = CInt(Val(stringArray(mDateFormat.IndexOf("1", 0))))
                 Dim intYear As Integer = CInt(Val(stringArray(mDateFormat.IndexOf("2", 0))))
+                ' A two-digit year up to TwoDigitNumber is in the 2000s, a later one in the 1900s.
+                If intYear < 100 Then intYear += CInt(IIf(intYear <= mTwoDigitNumber, 2000, 1900))
                 Return DateSerial(intYear, intMonth, intDay)
             Catch expThrown As Exception
                 Return DateValue("1/1/1900")

@@ -26,6 +26,7 @@ Partial Class frmMain
     Friend WithEvents mnuNewFile As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuOpen As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuOpenExample As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImportQIF As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mnuSetPassword As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuRemovePassword As System.Windows.Forms.ToolStripMenuItem
@@ -57,6 +58,7 @@ Partial Class frmMain
         Me.mnuNewFile = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuOpen = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuOpenExample = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuImportQIF = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.mnuSetPassword = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuRemovePassword = New System.Windows.Forms.ToolStripMenuItem
@@ -94,7 +96,7 @@ Partial Class frmMain
         '
         'mnuFile
         '
-        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuNewFile, Me.mnuOpen, Me.mnuOpenExample, Me.mnuSeparator1, Me.mnuSetPassword, Me.mnuRemovePassword, Me.mnuSeparator2, Me.mnuRecentFile0, Me.mnuRecentFile1, Me.mnuRecentFile2, Me.mnuRecentFile3, Me.mnuSeparator3, Me.mnuExit})
+        Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuNewFile, Me.mnuOpen, Me.mnuOpenExample, Me.mnuImportQIF, Me.mnuSeparator1, Me.mnuSetPassword, Me.mnuRemovePassword, Me.mnuSeparator2, Me.mnuRecentFile0, Me.mnuRecentFile1, Me.mnuRecentFile2, Me.mnuRecentFile3, Me.mnuSeparator3, Me.mnuExit})
         Me.mnuFile.Name = "mnuFile"
         Me.mnuFile.Text = "&File"
         '
@@ -112,6 +114,11 @@ Partial Class frmMain
         '
         Me.mnuOpenExample.Name = "mnuOpenExample"
         Me.mnuOpenExample.Text = "Open &Example File"
+        '
+        'mnuImportQIF
+        '
+        Me.mnuImportQIF.Name = "mnuImportQIF"
+        Me.mnuImportQIF.Text = "&Import QIF File..."
         '
         'mnuSetPassword
         '

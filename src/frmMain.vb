@@ -36,6 +36,7 @@ Public Class frmMain
         Me.Text = GlobalObj.MainApp.Title
         If lFileOpen Then Me.Text &= " - " & GlobalObj.MainApp.CurrentFileName
         mnuView.Enabled = lFileOpen
+        mnuImportQIF.Enabled = lFileOpen
         mnuSetPassword.Enabled = lFileOpen
         mnuRemovePassword.Enabled = lFileOpen
 
@@ -177,6 +178,13 @@ Public Class frmMain
         UpdateFileState()
         Return ""
     End Function
+
+    Private Sub mnuImportQIF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportQIF.Click
+        If Not ClosePage() Then Return
+        Using lImport As New frmQIF
+            lImport.ShowDialog(Me)
+        End Using
+    End Sub
 
     Private Sub mnuSetPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetPassword.Click
         Dim lPassword As String = InputBox("Please enter the new password of " & GlobalObj.MainApp.CurrentFileName & ", " & _

@@ -28,7 +28,7 @@ Public Class frmQIF
         panelAccount.Visible = False
 
         With GlobalObj.MainApp
-            BackColor = .Color(.CurrentColorScheme, clr.WindowBackground)
+            BackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
         End With
         ColourPanel(panelAccount)
         ' Both panels share one spot and only one is visible at a time.
@@ -38,7 +38,7 @@ Public Class frmQIF
         panelFormat.Left = 12
         panelFormat.Top = 12
 
-        panelCreateNew.BackColor = GlobalObj.MainApp.Color(GlobalObj.MainApp.CurrentColorScheme, clr.WindowBackgroundL)
+        panelCreateNew.BackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.ContainerFade)
         panelExisting.BackColor = panelCreateNew.BackColor
         panelSkip.BackColor = panelCreateNew.BackColor
         panelDateFormat.BackColor = panelCreateNew.BackColor
@@ -235,7 +235,7 @@ Public Class frmQIF
         comDateFormat3.SelectedIndex = CInt(Val(rv.QIFDateFormat.Substring(2, 1)))
         UpdateDateFormatExampleText()
         txtAccountDelimiter.Text = rv.QIFAccountDelimiter
-        NumericUpDown1.Text = CStr(Val(rv.QIFDate2Digit))
+        NumericUpDown1.Value = rv.QIFDate2Digit
         Update2DigitText()
         comCategoryLine.SelectedIndex = CInt(IIf(rv.QIFCategoryLine = "P", 0, 1))
     End Sub
