@@ -101,12 +101,12 @@ Public Class InputTests
             Dim lPage As frmInput1 = UI.OpenExampleWithPage("Accounts")
             Dim lCurrentCount As Integer = GlobalObj.Accounts("Current Account", True).TransactionCount
             AddEntry(lPage, "Holiday Account")
-            lPage.comCurrency.SelectedIndex = lPage.comCurrency.FindStringExact("US Dollar")
+            UI.Pick(lPage.comCurrency, "US Dollar")
             lPage.txtOpenBalance.Text = "150.25"
             lPage.txtMinBalance.Text = "-50"
             lPage.chkAccountStatus.Checked = True
             lPage.txtAbbreviationAccount.Text = "HOL"
-            lPage.comBank.SelectedIndex = lPage.comBank.FindStringExact("Bank of England")
+            UI.Pick(lPage.comBank, "Bank of England")
             lPage.txtAccountNum.Text = "12345678"
             lPage.txtSortCode.Text = "11-22-33"
             lPage.btnSaveChangesAccount.PerformClick()

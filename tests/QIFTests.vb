@@ -64,7 +64,7 @@ Public Class QIFTests
                                           lImport.btnAccountCreateNew.PerformClick()
                                           lImport.comAccounts.SelectedIndex = 0
                                           lImport.btnExistingAccount.PerformClick()
-                                          lImport.comAccounts.SelectedIndex = lImport.comAccounts.FindStringExact("Current Account")
+                                          UI.Pick(lImport.comAccounts, "Current Account")
                                           lImport.btnExistingAccount.PerformClick()
                                           lImport.btnOK.PerformClick()
                                       End Sub)

@@ -20,10 +20,6 @@ Public Class RegularTests
         Return Nothing
     End Function
 
-    Private Shared Sub Pick(ByVal aCombo As ComboBox, ByVal aText As String)
-        aCombo.SelectedIndex = aCombo.FindStringExact(aText)
-    End Sub
-
     ''' <summary>
     ''' Opens frmRegularEntry from the page's button, lets aSetup fill it in, and presses OK.
     ''' </summary>
@@ -38,10 +34,10 @@ Public Class RegularTests
     Private Shared Sub NewSeries(ByVal aPage As frmRegularTrans, ByVal aComment As String, ByVal aAccount As String, ByVal aCategory As String,
                                  ByVal aAmount As String, ByVal aStart As Date, ByVal aFrequency As String, Optional ByVal aEntry As Integer = 0)
         EnterSeries(aPage.btnNew, Sub(aEntryForm)
-                                      Pick(aEntryForm.comAccount, aAccount)
-                                      Pick(aEntryForm.comCategory, aCategory)
-                                      Pick(aEntryForm.comFrequency, aFrequency)
-                                      Pick(aEntryForm.comEntry, aEntryForm.comEntry.Items(aEntry))
+                                      UI.Pick(aEntryForm.comAccount, aAccount)
+                                      UI.Pick(aEntryForm.comCategory, aCategory)
+                                      UI.Pick(aEntryForm.comFrequency, aFrequency)
+                                      UI.Pick(aEntryForm.comEntry, aEntryForm.comEntry.Items(aEntry))
                                       aEntryForm.txtAmount.Text = aAmount
                                       aEntryForm.txtComment.Text = aComment
                                       aEntryForm.dateStart.Value = aStart
@@ -70,9 +66,9 @@ Public Class RegularTests
         UI.Run(Sub()
             Dim lPage As frmRegularTrans = UI.OpenExampleWithPage("frmRegularTrans")
             EnterSeries(lPage.btnNew, Sub(aForm)
-                                          Pick(aForm.comAccount, "Savings Account")
-                                          Pick(aForm.comCategory, "Wages")
-                                          Pick(aForm.comFrequency, "Weekly")
+                                          UI.Pick(aForm.comAccount, "Savings Account")
+                                          UI.Pick(aForm.comCategory, "Wages")
+                                          UI.Pick(aForm.comFrequency, "Weekly")
                                           aForm.txtAmount.Text = "250"
                                           aForm.btnAmountType.PerformClick()
                                           aForm.txtComment.Text = "Lodger"
@@ -81,8 +77,8 @@ Public Class RegularTests
                                           aForm.txtNumTrans.Text = "4"
                                       End Sub)
             EnterSeries(lPage.btnNew, Sub(aForm)
-                                          Pick(aForm.comCategory, "Car Tax")
-                                          Pick(aForm.comFrequency, "Yearly")
+                                          UI.Pick(aForm.comCategory, "Car Tax")
+                                          UI.Pick(aForm.comFrequency, "Yearly")
                                           aForm.txtAmount.Text = "165"
                                           aForm.txtComment.Text = "Road tax"
                                           aForm.radioEndDate.Checked = True
@@ -271,7 +267,7 @@ Public Class RegularTests
                              lEntry.comAccount.SelectedIndex = -1
                              lEntry.comAccount.SelectedIndex = -1
                              lEntry.btnOK.PerformClick()
-                             Pick(lEntry.comFrequency, "One-Off")
+                             UI.Pick(lEntry.comFrequency, "One-Off")
                              lEntry.btnViewException.PerformClick()
                              lEntry.btnCancel.PerformClick()
                          End Sub)

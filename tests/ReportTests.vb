@@ -38,12 +38,12 @@ Public Class ReportTests
             Dim lPage As frmBalance = CType(UI.OpenPage("frmBalance"), frmBalance)
             Assert.Equal("Future Balance", MainForm.lblCurrentPage.Text)
 
-            lPage.comAccounts.SelectedIndex = lPage.comAccounts.FindStringExact("Savings Account")
+            UI.Pick(lPage.comAccounts, "Savings Account")
             lPage.comTime.SelectedIndex = 0
             Assert.Equal(Expected("Savings Account", Today, Today.AddDays(7)), Drawn(lPage))
             Assert.Equal(100D, Drawn(lPage)(7) - Drawn(lPage)(0))
 
-            lPage.comAccounts.SelectedIndex = lPage.comAccounts.FindStringExact("Current Account")
+            UI.Pick(lPage.comAccounts, "Current Account")
             lPage.comTime.SelectedIndex = 2
             Assert.Equal(Expected("Current Account", Today, Today.AddMonths(1)), Drawn(lPage))
 
@@ -75,7 +75,7 @@ Public Class ReportTests
                 Dim lRange As New frmDateRange With {.Title = "Range", .AllowDateRangeType = eAllowDateRangeType.All, .FromDate = #3/1/2026#, .ToDate = #3/31/2026#}
                 UI.WithModal(Sub() lRange.ShowDialog(),
                              Sub(aForm)
-                                 lRange.comDateRangeType.SelectedIndex = lRange.comDateRangeType.FindStringExact(lKind)
+                                 UI.Pick(lRange.comDateRangeType, lKind)
                                  lRange.comPeriod.SelectedIndex = 1
                                  lRange.btnOK.PerformClick()
                              End Sub)

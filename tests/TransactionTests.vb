@@ -155,8 +155,8 @@ Public Class TransactionTests
 
             lPage.chkTransfer.Checked = True
             lPage.txtAmount.Text = "100"
-            lPage.comFrom.SelectedIndex = lPage.comFrom.FindStringExact("Current Account")
-            lPage.comTo.SelectedIndex = lPage.comTo.FindStringExact("Savings Account")
+            UI.Pick(lPage.comFrom, "Current Account")
+            UI.Pick(lPage.comTo, "Savings Account")
             lPage.txtComment.Text = "To savings"
             lPage.btnEnter.PerformClick()
 

@@ -94,6 +94,10 @@ Public Class UI
         End Using
     End Sub
 
+    Public Shared Sub Pick(ByVal aCombo As ComboBox, ByVal aText As String)
+        aCombo.SelectedIndex = aCombo.FindStringExact(aText)
+    End Sub
+
     ''' <summary>
     ''' Runs aAction once the window that is closing now has closed, as a user's next click does.
     ''' </summary>
