@@ -90,6 +90,16 @@ Namespace KnowDotNet.KDNGrid
             NullValue = aNullValue
         End Sub
 
+        ''' <summary>
+        ''' Mono's grid aborts the edit of its current cell when it loses the focus, even when it has
+        ''' no rows; a check box cell then looks for a row that is not there.
+        ''' </summary>
+        Protected Overrides Sub Abort(ByVal aRowNum As Integer)
+            With DataGridTableStyle.DataGrid
+                If aRowNum < .BindingContext(.DataSource, .DataMember).Count Then MyBase.Abort(aRowNum)
+            End With
+        End Sub
+
     End Class
 
     ''' <summary>
@@ -131,6 +141,8 @@ Namespace KnowDotNet.KDNGrid
             If mComboBox.Visible Then
                 mComboBox.Visible = False
                 If mComboBox.SelectedIndex >= 0 Then
+                    ' Mono's grid adds the row for a new entry only when its current cell moves.
+                    If aRowNum = aSource.Count Then aSource.AddNew()
                     TextBox.Text = mComboBox.Text
                     SetColumnValueAtRow(aSource, aRowNum, mComboBox.Text)
                 End If

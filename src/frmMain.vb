@@ -68,6 +68,8 @@ Public Class frmMain
             Case "frmReports" : mCurrentPage = New frmReports()
         End Select
 
+        ' Under Mono a page would share this window's bindings, and keep a closed page's lists.
+        mCurrentPage.BindingContext = New BindingContext
         mCurrentPage.MdiParent = Me
         mCurrentPage.WindowState = FormWindowState.Maximized
         mCurrentPage.Show()

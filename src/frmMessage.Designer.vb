@@ -64,7 +64,7 @@ Partial Class frmMessage
         Me.MinimizeBox = False
         Me.Name = "frmMessage"
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.ResumeLayout(False)
 
     End Sub

@@ -33,7 +33,7 @@ Public Class frmMessage
                 .Visible = (lTexts(i) <> "")
                 .Width = aButtonWidth
                 .Left = lLeft
-                If .Visible Then lLeft += aButtonWidth + MARGIN
+                If lTexts(i) <> "" Then lLeft += aButtonWidth + MARGIN
             End With
         Next
 

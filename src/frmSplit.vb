@@ -192,7 +192,7 @@ Public Class frmSplit
         Me.ClickedRowIndex = CGrid.GetClickedCellAndRow(CType(DataGrid1.DataSource, DataTable), DataGrid1, Me.ClickedColumnName, ID, False)
 
         'if just added the last (blank) row then set the remaining amount automatically 
-        If (Me.ClickedRowIndex = -1) AndAlso (dv.Item(dv.Count - 1).Item(2) Is System.DBNull.Value) Then
+        If (Me.ClickedRowIndex = -1) AndAlso dv.Count > 0 AndAlso (dv.Item(dv.Count - 1).Item(2) Is System.DBNull.Value) Then
             ' Fills the new row with whatever is still unallocated. For example, Amount 100.00
             ' with 60.00 already entered gives 40.00. mInputTotalAmount is the last computed
             ' total, taken before this row existed.

@@ -394,7 +394,6 @@ Partial Class frmTrans
         'btnEnter
         '
         Me.btnEnter.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.btnEnter.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnEnter.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnEnter.Location = New System.Drawing.Point(324, 116)
         Me.btnEnter.Name = "btnEnter"

@@ -482,7 +482,7 @@ Public Class frmTrans
         ChangesMade(False)
 
     End Sub
-    Private Sub DataGrid1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGrid1.KeyUp
+    Private Sub DataGrid1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         Dim RowIsSelected As Boolean = False
         ' IsSelected can throw when no row is current, for example at -1. That case counts as
         ' no selection.
@@ -515,6 +515,15 @@ Public Class frmTrans
             End If
         End If
     End Sub
+    ''' <summary>
+    ''' Delete in the grid goes to DataGrid1_KeyUp from here: Mono's grid would remove the selected
+    ''' rows itself although it is read-only, and its cell editor, not the grid, gets the key up.
+    ''' </summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        If keyData <> Keys.Delete OrElse Not DataGrid1.ContainsFocus Then Return MyBase.ProcessCmdKey(msg, keyData)
+        DataGrid1_KeyUp(DataGrid1, New KeyEventArgs(keyData))
+        Return True
+    End Function
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
         Call Display.NewMode()
         mTransObj = New Transaction
@@ -596,6 +605,8 @@ Public Class frmTrans
         Dim aDataTable As DataTable = New DataTable("Table1")
         aDataTable = GlobalObj.Accounts(Format(mCurrentAccountID, "")).CreateTransListDataSource(CurrentTableStyle)
         Dim aDataView As DataView = aDataTable.DefaultView
+        ' Mono's grid keeps the row numbers selected in the table it showed before.
+        If Not IsNothing(DataGrid1.DataSource) Then Call UnselectAllDataGridRows()
         DataGrid1.DataSource = aDataView
 
         Dim aTableStyle As DataGridTableStyle = CGrid.GetTableStyle(aDataTable)
@@ -640,8 +651,10 @@ Public Class frmTrans
         ' Selects the last row after a reload, or none when the account is empty.
         CurrentlySelectedRow = aDataTable.Rows.Count - 1
         Call UnselectAllDataGridRows()
-        DataGrid1.CurrentRowIndex = CurrentlySelectedRow
-        If CurrentlySelectedRow >= 0 Then DataGrid1.Select(CurrentlySelectedRow)
+        If CurrentlySelectedRow >= 0 Then
+            DataGrid1.CurrentRowIndex = CurrentlySelectedRow
+            DataGrid1.Select(CurrentlySelectedRow)
+        End If
         ChangesMade(False)
     End Sub
     Private Sub ChangeAccount()
@@ -871,9 +884,11 @@ Public Class frmTrans
             mTransObj.TransferAccountID = TransIDTo
             GlobalObj.Accounts(Format(TransIDFrom, "")).AddEditTransaction(mTransObj)
         End If
-        ' A single-transaction dialog closes after saving and does not reload the grid.
+        ' A single-transaction dialog closes after saving, with OK and no save prompt, and does not
+        ' reload the grid.
         If mDisplayTransOnly Then
-            Me.Close()
+            ChangesToSave = False
+            Me.DialogResult = Windows.Forms.DialogResult.OK
             Exit Sub
         End If
         LoadGrid()

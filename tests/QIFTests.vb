@@ -38,12 +38,7 @@ Public Class QIFTests
             UI.WithModal(Sub() MainForm.mnuImportQIF.PerformClick(),
                          Sub(aForm)
                              If TypeOf aForm IsNot frmQIF Then
-                                 If aForm.GetType().Name = "DialogForm" Then
-                                     ChooseFile(aForm, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "import.qif"))
-                                 Else
-                                     lMessages.Add(UI.MessageText(aForm))
-                                     aForm.DialogResult = DialogResult.OK
-                                 End If
+                                 ChooseFile(aForm, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "import.qif"))
                                  Return
                              End If
                              UI.Later(Sub()
@@ -68,7 +63,7 @@ Public Class QIFTests
                                           lImport.btnExistingAccount.PerformClick()
                                           lImport.btnOK.PerformClick()
                                       End Sub)
-                         End Sub)
+                         End Sub, lMessages)
             Assert.Equal({"The Date Format is invalid. Please correct before proceeding!", "The Account Delimiter must consist of 2 characters. Please correct before proceeding!",
                           "2 records were imported", "Please select which account you'd like to use!", "4 records were imported"}, lMessages)
             With New RegistryValues(GlobalObj.MainApp.Title, False)

@@ -251,11 +251,6 @@ Public Class RegularTests
             Dim lMessages As New List(Of String)
             UI.WithModal(Sub() lPage.btnNew.PerformClick(),
                          Sub(aForm)
-                             If TypeOf aForm IsNot frmRegularEntry Then
-                                 lMessages.Add(UI.MessageText(aForm))
-                                 aForm.DialogResult = DialogResult.OK
-                                 Return
-                             End If
                              Dim lEntry As frmRegularEntry = CType(aForm, frmRegularEntry)
                              lEntry.txtAmount.Text = ""
                              lEntry.btnOK.PerformClick()
@@ -270,7 +265,7 @@ Public Class RegularTests
                              UI.Pick(lEntry.comFrequency, "One-Off")
                              lEntry.btnViewException.PerformClick()
                              lEntry.btnCancel.PerformClick()
-                         End Sub)
+                         End Sub, lMessages)
             Assert.Equal({"Please enter a valid amount before proceeding!", "Please enter a valid number of entries!", "Please select an account!",
                           "Sorry, you can't create an exception for a one-off payment."}, lMessages)
             Assert.Equal(6, Rows(lPage).Count)

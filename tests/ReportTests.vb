@@ -50,18 +50,13 @@ Public Class ReportTests
             Dim lMessages As New List(Of String)
             UI.WithModal(Sub() lPage.comTime.SelectedIndex = 7,
                          Sub(aForm)
-                             If TypeOf aForm IsNot frmDateRange Then
-                                 lMessages.Add(UI.MessageText(aForm))
-                                 aForm.DialogResult = DialogResult.OK
-                                 Return
-                             End If
                              Dim lRange As frmDateRange = CType(aForm, frmDateRange)
                              lRange.DateTimePickerFrom.Value = Today.AddDays(20)
                              lRange.DateTimePickerTo.Value = Today.AddDays(10)
                              lRange.btnOK.PerformClick()
                              lRange.DateTimePickerFrom.Value = Today.AddDays(5)
                              lRange.btnOK.PerformClick()
-                         End Sub)
+                         End Sub, lMessages)
             Assert.Equal({"Invalid Date Range - the 'from' date is after the 'to' date!"}, lMessages)
             Assert.Equal(Expected("Current Account", Today.AddDays(5), Today.AddDays(10)), Drawn(lPage))
         End Sub)

@@ -52,9 +52,20 @@ Public Class TransactionTests
                 Assert.Equal(lTitle, lPage.panelList.HeaderText)
                 Assert.Equal(lAccount.TransactionCount, Grid(lPage).Rows.Count)
                 Assert.Equal(lAccount.AccountID, New RegistryValues(GlobalObj.MainApp.Title, False).CurrentAccountID)
+                UI.ClickCell(lPage.DataGrid1, 0, 1)
+                Assert.Equal(lAccount.Transactions(0).TransactionID, Grid(lPage).DefaultView(0)("Hidden_TransactionID"))
             Next
 
             Assert.Equal("Investment Account", CType(UI.OpenPage("frmTrans"), frmTrans).panelList.HeaderText)
+            Dim lAccounts As frmInput1 = UI.OpenPage("Accounts")
+            lAccounts.txtNewName.Text = "Travel Account"
+            lAccounts.btnAddNew.PerformClick()
+            Assert.Equal("Travel Account", lAccounts.lstEntries.Text)
+            lPage = UI.OpenPage("frmTrans")
+            UI.Pick(lPage.comAccounts, "Travel Account")
+            lPage.btnView.PerformClick()
+            Assert.Equal(0, Grid(lPage).Rows.Count)
+            UI.Raise(lPage.DataGrid1, "OnLeave", EventArgs.Empty)
         End Sub)
     End Sub
 
@@ -116,7 +127,8 @@ Public Class TransactionTests
             Assert.True(Grid(lPage).DefaultView(RowOf(lPage, "first"))("TransStatus"))
             UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "second"), 2)
             Assert.Equal("45.50", Grid(lPage).DefaultView(RowOf(lPage, "second"))("Withdrawal"))
-            Dim lMessages As List(Of String) = UI.Answer(Sub() UI.Raise(lPage.DataGrid1, "OnKeyUp", New KeyEventArgs(Keys.Delete)), DialogResult.Yes)
+            lPage.DataGrid1.Focus()
+            Dim lMessages As List(Of String) = UI.Answer(Sub() UI.PressKey(lPage.DataGrid1, Keys.Delete), DialogResult.Yes)
             Assert.Equal({"Are you sure you want to delete this record?"}, lMessages)
 
             UI.Reopen()
@@ -176,41 +188,61 @@ Public Class TransactionTests
         End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Clicks a cell of the split grid, and in the category column chooses aCategory from its list.
+    ''' </summary>
+    Private Shared Sub EnterSplitCell(ByVal aSplit As frmSplit, ByVal aRow As Integer, ByVal aColumn As Integer, Optional ByVal aCategory As String = "")
+        UI.ClickCell(aSplit.DataGrid1, aRow, aColumn)
+        If aCategory = "" Then Return
+        Dim lCombo As ComboBox = aSplit.DataGrid1.Controls.OfType(Of ComboBox)().First()
+        UI.Pick(lCombo, aCategory)
+        UI.Raise(lCombo, "OnSelectionChangeCommitted", EventArgs.Empty)
+    End Sub
+
     <Fact>
     Public Sub SplitsATransactionAmongCategories()
         UI.Run(Sub()
             Dim lPage As frmTrans = UI.OpenExampleWithPage("frmTrans")
             Dim lAccount As String = lPage.panelList.HeaderText
-            Dim lTotals As New List(Of String)
+            Dim lEntered As New List(Of String)
             Dim lMessages As New List(Of String)
             Dim lSplit As frmSplit = Nothing
+            Dim lButtonsSideBySide As Boolean
             lPage.btnNew.PerformClick()
             lPage.txtAmount.Text = "100"
             UI.WithModal(Sub() lPage.btnSplit.PerformClick(),
                          Sub(aForm)
                              If TypeOf aForm Is frmMessage Then
-                                 lMessages.Add(CType(aForm, frmMessage).lblMessage.Text)
+                                 Dim lMessage As frmMessage = CType(aForm, frmMessage)
+                                 lMessages.Add(lMessage.lblMessage.Text)
+                                 lButtonsSideBySide = lMessage.btnButton1.Right < lMessage.btnButton2.Left And lMessage.btnButton2.Right < lMessage.btnButton3.Left
                                  If lMessages.Count = 1 Then
-                                     CType(aForm, frmMessage).btnButton3.PerformClick()
+                                     lMessage.btnButton3.PerformClick()
                                      UI.Later(AddressOf lSplit.btnOK.PerformClick)
                                  Else
-                                     CType(aForm, frmMessage).btnButton2.PerformClick()
+                                     lMessage.btnButton2.PerformClick()
                                  End If
                                  Return
                              End If
                              lSplit = CType(aForm, frmSplit)
-                             Dim lRows As DataTable = CType(lSplit.DataGrid1.DataSource, DataTable)
-                             lRows.Rows.Add("Wages", "part one", "-60")
-                             lRows.Rows.Add("Car Tax", "part two", "0")
-                             UI.ClickCell(lSplit.DataGrid1, 1, 2)
-                             lTotals.Add(lSplit.lblTotalAmount.Text)
-                             lRows.Rows(1)("Amount") = "-30"
-                             UI.PressKey(lSplit.DataGrid1, Keys.D0)
-                             lTotals.Add(lSplit.lblTotalAmount.Text)
+                             Dim lAmount As DataGridTextBoxColumn = lSplit.DataGrid1.TableStyles(0).GridColumnStyles(2)
+                             Dim lRows As DataView = CType(lSplit.DataGrid1.DataSource, DataTable).DefaultView
+                             lSplit.DataGrid1.Focus()
+                             EnterSplitCell(lSplit, 0, 0, "Wages")
+                             EnterSplitCell(lSplit, 0, 2)
+                             lEntered.Add(lRows(0)("Amount"))
+                             lAmount.TextBox.Text = "-60"
+                             EnterSplitCell(lSplit, 1, 0, "Car Tax")
+                             lEntered.Add(lRows(1)("Amount"))
+                             EnterSplitCell(lSplit, 1, 2)
+                             lAmount.TextBox.Text = "-30"
+                             EnterSplitCell(lSplit, 1, 1)
+                             lEntered.Add(lSplit.lblTotalAmount.Text)
                              lSplit.btnOK.PerformClick()
                          End Sub)
-            Assert.Equal({"Total: -60.00", "Total: -90.00"}, lTotals)
+            Assert.Equal({"-100", "-40", "Total: -90.00"}, lEntered)
             Assert.Equal(2, lMessages.Count)
+            Assert.True(lButtonsSideBySide)
             Assert.Contains("automatically adding a new uncategorised split entry with amount -10.00", lMessages(1))
             lPage.txtComment.Text = "Split three ways"
             lPage.btnEnter.PerformClick()
@@ -237,8 +269,15 @@ Public Class TransactionTests
             Dim lAccount As Account = GlobalObj.Accounts("Savings Account", True)
             Dim lTransaction As New Transaction(lAccount.AccountID, 0, Today, 25D, "From the dialog", "", 0, 0, GlobalObj.Categories("Wages", True).CategoryID, 0)
             Dim lResult As DialogResult
+            Dim lMessages As New List(Of String)
             UI.WithModal(Sub() lResult = New frmTrans(lAccount.AccountID, lTransaction).ShowDialog(),
-                         Sub(aForm) CType(aForm, frmTrans).btnEnter.PerformClick())
+                         Sub(aForm)
+                             CType(aForm, frmTrans).txtAmount.Text = ""
+                             CType(aForm, frmTrans).btnEnter.PerformClick()
+                             CType(aForm, frmTrans).txtAmount.Text = "25"
+                             CType(aForm, frmTrans).btnEnter.PerformClick()
+                         End Sub, lMessages)
+            Assert.Equal({"Please enter an amount before saving."}, lMessages)
             Assert.Equal(DialogResult.OK, lResult)
 
             UI.Reopen()

@@ -76,22 +76,46 @@ Public Class UI
 
     ''' <summary>
     ''' Runs aAction; each modal window that it opens is handed to aHandler once, after the
-    ''' window shows, to read and answer.
+    ''' window shows, to read and answer. A window whose handler fails is closed, and the failure
+    ''' thrown when aAction ends.
     ''' </summary>
     Public Shared Sub WithModal(ByVal aAction As Action, ByVal aHandler As Action(Of Form))
         Dim lSeen As New List(Of Form)
+        Dim lError As Exception = Nothing
         Using lTimer As New System.Windows.Forms.Timer With {.Interval = 50}
             AddHandler lTimer.Tick, Sub()
                                         For Each lForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
                                             If lForm.Modal AndAlso lForm.Visible AndAlso Not lSeen.Contains(lForm) Then
                                                 lSeen.Add(lForm)
-                                                lForm.BeginInvoke(aHandler, lForm)
+                                                lForm.BeginInvoke(Sub()
+                                                                      Try
+                                                                          aHandler(lForm)
+                                                                      Catch ex As Exception
+                                                                          lError = If(lError, ex)
+                                                                          lForm.Close()
+                                                                      End Try
+                                                                  End Sub)
                                             End If
                                         Next
                                     End Sub
             lTimer.Start()
             aAction()
         End Using
+        If lError IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(lError).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' As WithModal, but each message box is answered with OK, and its text added to aMessages.
+    ''' </summary>
+    Public Shared Sub WithModal(ByVal aAction As Action, ByVal aHandler As Action(Of Form), ByVal aMessages As List(Of String))
+        WithModal(aAction, Sub(aForm)
+                               If aForm.GetType().Name <> "MessageBoxForm" Then
+                                   aHandler(aForm)
+                                   Return
+                               End If
+                               aMessages.Add(MessageText(aForm))
+                               aForm.DialogResult = DialogResult.OK
+                           End Sub)
     End Sub
 
     Public Shared Sub Pick(ByVal aCombo As ComboBox, ByVal aText As String)
@@ -134,22 +158,24 @@ Public Class UI
     End Sub
 
     ''' <summary>
-    ''' Presses a key on a control that has the focus.
+    ''' Presses a key on a control that has the focus, as the window system hands it on before the
+    ''' control itself sees it.
     ''' </summary>
     Public Shared Sub PressKey(ByVal aControl As Control, ByVal aKey As Keys)
-        aControl.GetType().GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(aControl, New Object() {New Message(), aKey})
+        aControl.PreProcessMessage(Message.Create(aControl.Handle, &H100, New IntPtr(aKey), IntPtr.Zero))
     End Sub
 
     ''' <summary>
-    ''' Puts the mouse over a cell of the grid and releases the button there.
+    ''' Puts the mouse over a cell of the grid and clicks there.
     ''' </summary>
     Public Shared Sub ClickCell(ByVal aGrid As DataGrid, ByVal aRow As Integer, ByVal aColumn As Integer)
-        aGrid.CurrentRowIndex = aRow
+        If aRow < aGrid.BindingContext(aGrid.DataSource, aGrid.DataMember).Count Then aGrid.CurrentRowIndex = aRow
         Application.DoEvents()
         Dim lCell As Rectangle = aGrid.GetCellBounds(aRow, aColumn)
         Dim lPoint As New Point(lCell.X + lCell.Width \ 2, lCell.Y + lCell.Height \ 2)
         Cursor.Position = aGrid.PointToScreen(lPoint)
         Application.DoEvents()
+        Raise(aGrid, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, lPoint.X, lPoint.Y, 0))
         Raise(aGrid, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, lPoint.X, lPoint.Y, 0))
     End Sub
 
