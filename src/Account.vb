@@ -36,7 +36,7 @@ Public Class Account
     Private Const SORTCODE_MAX As Integer = 12
 #End Region
 
-    Private TransactionCollection As New Transactions
+    Friend TransactionCollection As New Transactions
 
 #Region "Class Constructors"
 	Public Sub New()

@@ -37,6 +37,8 @@ Imports System.Data.OleDb
         If aAccount.AccountID > 0 Then
             For iLoop As Integer = 0 To List.Count - 1
                 If CType(List.Item(iLoop), Account).AccountID = aAccount.AccountID Then
+                    ' The edited account keeps the transactions of the one it replaces.
+                    aAccount.TransactionCollection = CType(List.Item(iLoop), Account).TransactionCollection
                     List.Item(iLoop) = aAccount
                     DumpDataToDatabase("")
                     Return aAccount.AccountID

@@ -154,11 +154,20 @@ Public Class Categories
         For lAcc = 0 To GlobalObj.Accounts.Count - 1
             For lTrans = 0 To GlobalObj.Accounts.Item(lAcc).TransactionCount - 1
                 If GlobalObj.Accounts.Item(lAcc).Transaction(lTrans).CategoryID = aCategoryID Then
-                    ' Transactions that used the deleted category get ID 0.
+                    ' Transactions that used the deleted category get ID 0, in the file too.
                     GlobalObj.Accounts.Item(lAcc).Transaction(lTrans).CategoryID = 0
+                    GlobalObj.Accounts.Item(lAcc).AddEditTransaction(GlobalObj.Accounts.Item(lAcc).Transaction(lTrans))
                 End If
             Next
         Next
+        'Remove ID from scheduled transactions and their exceptions
+        For Each lSeries As RegularTransSeries In GlobalObj.RegularTransSeries
+            If lSeries.CategoryID = aCategoryID Then lSeries.CategoryID = 0
+            For lTrans = 0 To lSeries.NumExceptions - 1
+                If lSeries.ExceptionsCollection(lTrans).CategoryID = aCategoryID Then lSeries.ExceptionsCollection(lTrans).CategoryID = 0
+            Next
+        Next
+        GlobalObj.RegularTransSeries.DumpDataToDatabase("")
         'Remove ID from CatGroups
         For lGroup = 0 To GlobalObj.CatGroups.Count - 1
             For lLink = 0 To GlobalObj.CatGroups.Item(lGroup).NumLinks - 1

@@ -449,7 +449,7 @@ Imports System.Windows.Forms
                     'Run through the exceptions list and add records for each one.
                     lRegularTransInd = Item(i).ExceptionsCollection(j)
                     lFieldValues(0) = lRegularTransInd.RegularTransIndID
-                    lFieldValues(1) = lRegularTransInd.RegularTransSeriesID
+                    lFieldValues(1) = Item(i).RegularTransSeriesID
                     lFieldValues(2) = "#" & lRegularTransInd.NewDate.ToString(GlobalObj.MainApp.SQLDateFormat) & "#"
                     lFieldValues(3) = "#" & lRegularTransInd.ReplacedDate.ToString(GlobalObj.MainApp.SQLDateFormat) & "#"
                     lFieldValues(4) = lRegularTransInd.AccountID

@@ -422,8 +422,7 @@ Public Class Banks
             List.RemoveAt(index)
             'Save to database
             DumpDataToDatabase("")
-            ' Accounts are reset after the save, so those account changes are not part of this
-            ' dump.
+            ' The accounts that used the bank are reset, and saved, after the banks.
             TidyUpDeletedBank(aBankID)
         End If
     End Sub
@@ -452,6 +451,7 @@ Public Class Banks
                 GlobalObj.Accounts.Item(i).BankID = 0
             End If
         Next
+        GlobalObj.Accounts.DumpDataToDatabase("")
     End Sub
 #End Region
 

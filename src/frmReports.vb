@@ -536,6 +536,7 @@ Public Class frmReports
                 ' Balance column, before any transaction rows.
                 .AddText(AccountLine(Nothing, LongestCategoryTitle, TextReportLineType.Total, TotalAmount), True)
                 aAccount = GlobalObj.Accounts(Format((lAccountID)))
+                aAccount.Transactions.Sort()
                 ' The running balance starts at the opening balance and adds every transaction,
                 ' including those before the start date, so the Balance column shows the true
                 ' account balance. Only transactions inside the range are printed.

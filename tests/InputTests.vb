@@ -59,10 +59,12 @@ Public Class InputTests
                          UI.Answer(Sub() MainForm.OpenChildForm("Banks", False, Now), DialogResult.Yes))
             lPage = CType(MainForm.ActiveMdiChild, frmInput1)
             Assert.Equal("Are you sure you want to delete bank 'Southern Bank'?", DeleteEntry(lPage, "Southern Bank"))
+            DeleteEntry(lPage, "Bank of England")
 
             UI.Reopen()
             Dim lBank As Bank = GlobalObj.Banks("Northern Bank", True)
-            Assert.Equal(4, GlobalObj.Banks.Count)
+            Assert.Equal(3, GlobalObj.Banks.Count)
+            Assert.Equal(0, GlobalObj.Accounts("Current Account", True).BankID)
             Assert.Equal({"1 High Street", "Belfast", "BT1 1AA", "www.northernbank.example", "help@northernbank.example", "Branch in town"},
                          {lBank.Address1, lBank.Address2, lBank.PostCode, lBank.Website, lBank.Email, lBank.Comment})
             Assert.Equal({"Work 028 9000 0001", "Mobile 07700 900123"}, {lBank(0) & " " & lBank.ContactNum(0), lBank(1) & " " & lBank.ContactNum(1)})
@@ -84,9 +86,14 @@ Public Class InputTests
             SelectEntry(lPage, "Hobbies")
             lPage.txtNameType1.Text = "Hobbies and Games"
             lPage.btnSaveChangesType1.PerformClick()
+            Dim lTelephoneID As Integer = GlobalObj.Categories("Telephone", True).CategoryID
             Assert.Equal("Are you sure you want to delete category 'Telephone'?", DeleteEntry(lPage, "Telephone"))
 
             UI.Reopen()
+            For Each lAccount As Account In GlobalObj.Accounts
+                Assert.DoesNotContain(lAccount.Transactions.Cast(Of Transaction)(), Function(aTransaction) aTransaction.CategoryID = lTelephoneID)
+            Next
+            Assert.DoesNotContain(GlobalObj.RegularTransSeries.Cast(Of RegularTransSeries)(), Function(aSeries) aSeries.CategoryID = lTelephoneID)
             Assert.Equal(24, GlobalObj.Categories.Count)
             Assert.Equal(GlobalObj.Categories("Garden", True).CategoryID, GlobalObj.Categories.getQuickCategoryID)
             Assert.Equal("Garden Centre Road", GlobalObj.Categories("Garden", True).Address1)
@@ -116,6 +123,11 @@ Public Class InputTests
             SelectEntry(lPage, "Spare Account")
             lPage.txtCommentsAccount.Text = "Kept for later"
             lPage.btnSaveChangesAccount.PerformClick()
+            Dim lSavingsCount As Integer = GlobalObj.Accounts("Savings Account", True).TransactionCount
+            SelectEntry(lPage, "Savings Account")
+            lPage.txtMinBalance.Text = "-20"
+            lPage.btnSaveChangesAccount.PerformClick()
+            Assert.Equal(lSavingsCount, GlobalObj.Accounts("Savings Account", True).TransactionCount)
             Assert.Equal("This account has " & lCurrentCount & " related transaction(s)." & vbNewLine & vbNewLine &
                          "Are you sure you want to delete account 'Current Account' and associated transactions?", DeleteEntry(lPage, "Current Account"))
 

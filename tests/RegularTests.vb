@@ -44,6 +44,19 @@ Public Class RegularTests
                                   End Sub)
     End Sub
 
+    ''' <summary>
+    ''' In the entry form, makes an exception of occurrence aOccurrence with aAmount, moved to
+    ''' aNewDate when one is given.
+    ''' </summary>
+    Private Shared Sub AddException(ByVal aForm As frmRegularEntry, ByVal aOccurrence As Integer, ByVal aAmount As String, Optional ByVal aNewDate As Date = Nothing)
+        aForm.btnViewException.PerformClick()
+        aForm.comReplacedDate.SelectedIndex = aOccurrence
+        aForm.btnCreateEditEx.PerformClick()
+        If aNewDate <> Nothing Then aForm.dateEx.Value = aNewDate
+        aForm.txtAmountEx.Text = aAmount
+        aForm.btnAddException.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub ListsTheScheduledTransactionsComingDue()
         UI.Run(Sub()
@@ -110,31 +123,25 @@ Public Class RegularTests
             Dim lPage As frmRegularTrans = UI.OpenExampleWithPage("frmRegularTrans")
             Dim lStart As Date = Today.AddDays(1)
             NewSeries(lPage, "Gym", "Current Account", "Child Care", "30", lStart, "Monthly")
+            EnterSeries(lPage.btnNew, Sub(aForm)
+                                          UI.Pick(aForm.comFrequency, "Monthly")
+                                          aForm.txtAmount.Text = "12"
+                                          aForm.txtComment.Text = "Swim"
+                                          AddException(aForm, 0, "15")
+                                      End Sub)
             For Each lAmount As String In New String() {"45", "50"}
                 UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "Gym"), 1)
-                EnterSeries(lPage.btnEdit, Sub(aForm)
-                                               aForm.btnViewException.PerformClick()
-                                               aForm.comReplacedDate.SelectedIndex = 0
-                                               aForm.btnCreateEditEx.PerformClick()
-                                               aForm.dateEx.Value = lStart.AddDays(2)
-                                               aForm.txtAmountEx.Text = lAmount
-                                               aForm.btnAddException.PerformClick()
-                                           End Sub)
+                EnterSeries(lPage.btnEdit, Sub(aForm) AddException(aForm, 0, lAmount, lStart.AddDays(2)))
             Next
             Dim lRow As Integer = RowOf(lPage, "Gym")
             Assert.Equal({lStart.AddDays(2).ToString(), "-50.00"}, {Rows(lPage)(lRow)("FutureDate").ToString(), Rows(lPage)(lRow)("Amount")})
             Assert.Equal(1, Series("Gym").NumExceptions)
 
             UI.Reopen()
+            Assert.Equal(1, Series("Swim").NumExceptions)
             lPage = UI.OpenPage("frmRegularTrans")
             UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "Gym"), 1)
-            EnterSeries(lPage.btnEdit, Sub(aForm)
-                                           aForm.btnViewException.PerformClick()
-                                           aForm.comReplacedDate.SelectedIndex = 1
-                                           aForm.btnCreateEditEx.PerformClick()
-                                           aForm.txtAmountEx.Text = "60"
-                                           aForm.btnAddException.PerformClick()
-                                       End Sub)
+            EnterSeries(lPage.btnEdit, Sub(aForm) AddException(aForm, 1, "60"))
             Dim lIDs As New List(Of Integer)
             For i As Integer = 0 To Series("Gym").NumExceptions - 1
                 lIDs.Add(Series("Gym")(i).RegularTransIndID)

@@ -138,6 +138,16 @@ Public Class ReportTests
             Assert.Equal(lExpected, lTotals)
             Assert.Contains("Cash Withdrawal", lPage.rtbOutput.Lines(0))
 
+            lPage.comList.SelectedIndex = 2
+            Tick(lPage, "Savings Account")
+            lPage.btnUpdateReport.PerformClick()
+            Dim lDates As New List(Of Date)
+            For Each lLine As String In lPage.rtbOutput.Lines
+                If IsDate(lLine.Split(ControlChars.Tab)(0)) Then lDates.Add(CDate(lLine.Split(ControlChars.Tab)(0)))
+            Next
+            Assert.Equal(GlobalObj.Accounts("Savings Account", True).TransactionCount, lDates.Count)
+            Assert.Equal(lDates.OrderBy(Function(aDate) aDate), lDates)
+
             Dim lPages As New List(Of Boolean)
             AddHandler lPage.PrintDocument1.PrintPage, Sub(aSender, aPrint) lPages.Add(aPrint.HasMorePages)
             UI.WithModal(Sub() lPage.btnPrinter.PerformClick(), Sub(aForm) UI.Later(AddressOf aForm.Close))
