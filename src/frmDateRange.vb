@@ -335,6 +335,8 @@ Public Class frmDateRange
                 Me.Size = New Size(374, 174)
                 comDateRangeType.Location = New Point(8, 56)
                 lblTo.Location = New Point(232, 56)
+                DateCombo1Pos = New Point(124, 56)
+                DateCombo2Pos = New Point(260, 56)
 
         End Select
 

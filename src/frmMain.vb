@@ -70,6 +70,7 @@ Public Class frmMain
 
         ' Under Mono a page would share this window's bindings, and keep a closed page's lists.
         mCurrentPage.BindingContext = New BindingContext
+        mCurrentPage.Tag = aFormName
         mCurrentPage.MdiParent = Me
         mCurrentPage.WindowState = FormWindowState.Maximized
         mCurrentPage.Show()
@@ -189,8 +190,8 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuSetPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetPassword.Click
-        Dim lPassword As String = InputBox("Please enter the new password of " & GlobalObj.MainApp.CurrentFileName & ", " & _
-            GlobalObj.MainApp.MinPasswordLength & " to " & GlobalObj.MainApp.MaxPasswordLength & " characters.", GlobalObj.MainApp.Title)
+        Dim lPassword As String = InputBox("Please enter a new password of " & GlobalObj.MainApp.MinPasswordLength & " to " & _
+            GlobalObj.MainApp.MaxPasswordLength & " characters for " & GlobalObj.MainApp.CurrentFileName & ".", GlobalObj.MainApp.Title)
         If lPassword <> "" Then ShowMessage(SetFilePassword(lPassword))
     End Sub
 
@@ -232,13 +233,14 @@ Public Class frmMain
 
     ''' <summary>
     ''' The scheme is kept in the registry under the names that MainApp reads, and used by the pages
-    ''' opened after it.
+    ''' opened after it; the page being shown is shown again in it.
     ''' </summary>
     Private Sub mnuColourScheme_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuColourScheme.DropDownItemClicked
         Dim lRegistryValues As New RegistryValues(GlobalObj.MainApp.Title, False)
         lRegistryValues.ColourScheme = e.ClickedItem.Text
         lRegistryValues.SaveAllValues()
         GlobalObj.MainApp.CurrentColorScheme = New MainApp().CurrentColorScheme
+        If Not IsNothing(mCurrentPage) AndAlso Not mCurrentPage.IsDisposed Then OpenChildForm(mCurrentPage.Tag, False, Nothing)
     End Sub
 
 End Class

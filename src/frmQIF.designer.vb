@@ -537,6 +537,9 @@ Partial Class frmQIF
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(612, 318)
+        ' Mono sizes a window that has neither a control box nor a title as one with no caption,
+        ' and keeps that size when the title comes, so the title is set first.
+        Me.Text = "QIF Importer"
         Me.ControlBox = False
         Me.Controls.Add(Me.panelFormat)
         Me.Controls.Add(Me.btnCancel)
@@ -546,7 +549,6 @@ Partial Class frmQIF
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Name = "frmQIF"
         Me.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Hide
-        Me.Text = "QIF Importer"
         Me.panelAccount.ResumeLayout(False)
         Me.panelCreateNew.ResumeLayout(False)
         Me.panelExisting.ResumeLayout(False)

@@ -71,6 +71,11 @@ Public Class ReportTests
                 UI.WithModal(Sub() lRange.ShowDialog(),
                              Sub(aForm)
                                  UI.Pick(lRange.comDateRangeType, lKind)
+                                 Dim lShown As Control() = New Control() {lRange.lblTitle, lRange.comDateRangeType, lRange.DateTimePickerFrom, lRange.lblTo,
+                                                                          lRange.DateTimePickerTo, lRange.comPeriod}.Where(Function(aControl) aControl.Visible).ToArray()
+                                 For Each lControl As Control In lShown
+                                     Assert.Single(lShown, Function(aOther) aOther.Bounds.IntersectsWith(lControl.Bounds))
+                                 Next
                                  lRange.comPeriod.SelectedIndex = 1
                                  lRange.btnOK.PerformClick()
                              End Sub)
