@@ -100,6 +100,8 @@ Public Class frmTrans
                 .txtAmount.Text = ""
                 .txtComment.Text = ""
                 .txtNumber.Text = ""
+                ' Twice, as in Load: the bound combo keeps its first item after the first.
+                .comCategory.SelectedIndex = -1
                 .comCategory.SelectedIndex = -1
             End With
         End Sub

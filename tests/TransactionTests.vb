@@ -83,7 +83,11 @@ Public Class TransactionTests
             lPage.txtNumber.Text = "000123"
             lPage.btnEnter.PerformClick()
             EnterNew(lPage, "20", "Wages")
-            Assert.Equal(lCount + 2, Grid(lPage).Rows.Count)
+            lPage.btnNew.PerformClick()
+            lPage.txtAmount.Text = "7"
+            lPage.txtComment.Text = "No category"
+            lPage.btnEnter.PerformClick()
+            Assert.Equal(lCount + 3, Grid(lPage).Rows.Count)
 
             UI.Reopen()
             Dim lCategory As Category = GlobalObj.Categories("Holiday Fund", True)
@@ -95,6 +99,7 @@ Public Class TransactionTests
             Assert.Equal(-12.34D, lAdded.Amount)
             Assert.Equal("Deposit for the trip", lAdded.Comment)
             Assert.Equal("000123", lAdded.ChequeNumber)
+            Assert.Single(GlobalObj.Accounts(lAccount, True).Transactions.Cast(Of Transaction)(), Function(aTransaction) aTransaction.Comment = "No category" And aTransaction.CategoryID = 0)
         End Sub)
     End Sub
 
