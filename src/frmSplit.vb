@@ -229,12 +229,10 @@ Public Class frmSplit
         ' dv is the table's DefaultView.
         mTotalSplits = dv.Count
 
-        'remove all old splits 
-        mTrans.RemoveAllSplits()
-
         'if more than one split entry then check that the total split amount matches transaction amount
         Select Case mTotalSplits
             Case 0
+                mTrans.RemoveAllSplits()
 
             ' Pressing OK here adds no splits back, because the add-back loop is only in Case
             ' Else. The transaction is left with none, and ValueUpdated is still raised.
@@ -245,6 +243,8 @@ Public Class frmSplit
                     e.Cancel = True
                     Me.DialogResult = DialogResult.None
                     dataOK = False
+                Else
+                    mTrans.RemoveAllSplits()
                 End If
             Case Else
                 'if split total <> transaction amount 
@@ -274,6 +274,8 @@ Public Class frmSplit
 
                 'if haven't clicked cancel then insert all the rows back in
                 If dataOK = True Then
+                    'remove all old splits 
+                    mTrans.RemoveAllSplits()
                     'add back all the new rows
                     Dim mCount As Integer
                     Dim mCategoryID As Integer

@@ -357,6 +357,9 @@ Public Class frmTrans
                 comAccounts.SelectedIndex = AcctIDX
             End If
             mCurrentAccountID = comAccounts.SelectedValue
+            ' As after View: the transfer combos and the View button follow the account shown.
+            Call UpdateViewButton()
+            Call SetUpTransferAccountCombos()
         End If
         If mDisplayTransOnly = False Then
             ChangeAccount()
@@ -456,7 +459,7 @@ Public Class frmTrans
         Dim i As Integer = CGrid.GetClickedCellAndRow(CType(DataGrid1.DataSource, DataTable), DataGrid1, GridColumnName, Value, False)
         If i > -1 Then DataGrid1.Select(i)
         ' Clicking the already-selected row a second time opens it for editing.
-        Dim SelectHasntChanged As Boolean = (CurrentlySelectedRow = i)
+        Dim SelectHasntChanged As Boolean = (CurrentlySelectedRow = i) And i > -1
         CurrentlySelectedRow = i
         ' Clicking the status cell flips the cleared flag at once. It writes both the database
         ' record and the in-memory transaction, with no Save step. TransStatus is 1 when
@@ -520,9 +523,11 @@ Public Class frmTrans
     ''' <summary>
     ''' Delete in the grid goes to DataGrid1_KeyUp from here: Mono's grid would remove the selected
     ''' rows itself although it is read-only, and its cell editor, not the grid, gets the key up.
+    ''' An account with no rows keeps all keys from the grid, which fails moving its cell there.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-        If keyData <> Keys.Delete OrElse Not DataGrid1.ContainsFocus Then Return MyBase.ProcessCmdKey(msg, keyData)
+        If Not DataGrid1.ContainsFocus Then Return MyBase.ProcessCmdKey(msg, keyData)
+        If keyData <> Keys.Delete Then Return MyBase.ProcessCmdKey(msg, keyData) OrElse CType(DataGrid1.DataSource, DataTable).DefaultView.Count = 0
         DataGrid1_KeyUp(DataGrid1, New KeyEventArgs(keyData))
         Return True
     End Function
@@ -556,6 +561,11 @@ Public Class frmTrans
         Dim amount As Decimal = Val(txtAmount.Text)
         If btnAmountType.ImageIndex = AmountImage.Withdrawal Then amount = amount * -1
         mTransObj.Amount = amount
+        ' UpdateFieldsFromObject fills every field from mTransObj after the split, so what was
+        ' typed before it goes there too.
+        mTransObj.EntryDate = DateValue(EntryDate.Value)
+        mTransObj.ChequeNumber = txtNumber.Text
+        mTransObj.Comment = txtComment.Text
         ' frmSplit receives the signed amount. A 25.00 withdrawal is passed as -25.
         childSplit = New frmSplit(mTransObj)
         AddHandler childSplit.ValueUpdated, AddressOf childSplitValueUpdated

@@ -66,6 +66,13 @@ Public Class TransactionTests
             lPage.btnView.PerformClick()
             Assert.Equal(0, Grid(lPage).Rows.Count)
             UI.Raise(lPage.DataGrid1, "OnLeave", EventArgs.Empty)
+            lPage.DataGrid1.Focus()
+            UI.PressKey(lPage.DataGrid1, Keys.Tab)
+            UI.PressKey(lPage.DataGrid1, Keys.Right)
+            UI.Raise(lPage.DataGrid1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 50, 30, 0))
+            Assert.False(lPage.btnEnter.Visible)
+            EnterNew(lPage, "12", "Wages", "First entry")
+            Assert.Equal(1, Grid(lPage).Rows.Count)
         End Sub)
     End Sub
 
@@ -162,9 +169,16 @@ Public Class TransactionTests
     <Fact>
     Public Sub ATransferMakesTheMatchingTransactionInTheOtherAccount()
         UI.Run(Sub()
-            Dim lPage As frmTrans = UI.OpenExampleWithPage("frmTrans")
+            UI.OpenExample()
+            With New RegistryValues(GlobalObj.MainApp.Title, False)
+                .CurrentAccountID = GlobalObj.Accounts("Savings Account", True).AccountID
+                .SaveAllValues()
+            End With
+            Dim lPage As frmTrans = UI.OpenPage("frmTrans")
             lPage.btnNew.PerformClick()
             lPage.chkTransfer.Checked = True
+            Assert.Equal("Savings Account", lPage.comFrom.Text)
+            Assert.False(lPage.btnView.Enabled)
             lPage.comFrom.SelectedIndex = lPage.comTo.SelectedIndex
             lPage.txtAmount.Text = "100"
             Dim lMessages As List(Of String) = UI.Answer(Sub() lPage.btnEnter.PerformClick(), DialogResult.OK)
@@ -214,6 +228,8 @@ Public Class TransactionTests
             Dim lSplit As frmSplit = Nothing
             Dim lButtonsSideBySide As Boolean
             lPage.btnNew.PerformClick()
+            lPage.EntryDate.Value = #12/10/2026#
+            lPage.txtComment.Text = "Split three ways"
             lPage.txtAmount.Text = "100"
             UI.WithModal(Sub() lPage.btnSplit.PerformClick(),
                          Sub(aForm)
@@ -249,13 +265,38 @@ Public Class TransactionTests
             Assert.Equal(2, lMessages.Count)
             Assert.True(lButtonsSideBySide)
             Assert.Contains("automatically adding a new uncategorised split entry with amount -10.00", lMessages(1))
-            lPage.txtComment.Text = "Split three ways"
+            lPage.btnEnter.PerformClick()
+
+            UI.Reopen()
+            lPage = UI.OpenPage("frmTrans")
+            UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "Split three ways"), 2)
+            UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "Split three ways"), 2)
+            lMessages.Clear()
+            UI.WithModal(Sub() lPage.btnSplit.PerformClick(),
+                         Sub(aForm)
+                             If TypeOf aForm Is frmMessage Then
+                                 lMessages.Add(CType(aForm, frmMessage).lblMessage.Text)
+                                 CType(aForm, frmMessage).btnButton3.PerformClick()
+                                 UI.Later(AddressOf lSplit.btnCancel.PerformClick)
+                                 Return
+                             End If
+                             lSplit = CType(aForm, frmSplit)
+                             lSplit.DataGrid1.Focus()
+                             EnterSplitCell(lSplit, 0, 2)
+                             CType(lSplit.DataGrid1.TableStyles(0).GridColumnStyles(2), DataGridTextBoxColumn).TextBox.Text = "-50"
+                             EnterSplitCell(lSplit, 0, 1)
+                             lSplit.btnOK.PerformClick()
+                         End Sub)
+            Assert.Equal(1, lMessages.Count)
+            lPage.txtNumber.Text = "7"
             lPage.btnEnter.PerformClick()
 
             UI.Reopen()
             Dim lSplits As New List(Of String)
             For Each lTransaction As Transaction In GlobalObj.Accounts(lAccount, True).Transactions
                 If lTransaction.Comment = "Split three ways" Then
+                    Assert.Equal(#12/10/2026#, lTransaction.EntryDate)
+                    Assert.Equal("7", lTransaction.ChequeNumber)
                     Assert.Equal(-1, lTransaction.CategoryID)
                     Assert.Equal(-100D, lTransaction.Amount)
                     For i As Integer = 0 To lTransaction.SplitCount - 1
