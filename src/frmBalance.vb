@@ -167,6 +167,7 @@ Public Class frmBalance
                     ' cancel.
                     ManuallySetTimeCombo()
                 End With
+                frmDR.Dispose()
         End Select
 
         If StartDate.Date <> OldStartDate.Date Or EndDate.Date <> OldEndDate.Date Then UpdateGraph()

@@ -773,6 +773,7 @@ Public Class frmReports
                 End If
             End If
         End With
+        frmDR.Dispose()
     End Sub
 
     Private Sub form_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize

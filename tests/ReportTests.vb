@@ -48,16 +48,22 @@ Public Class ReportTests
             Assert.Equal(Expected("Current Account", Today, Today.AddMonths(1)), Drawn(lPage))
 
             Dim lMessages As New List(Of String)
-            UI.WithModal(Sub() lPage.comTime.SelectedIndex = 7,
-                         Sub(aForm)
-                             Dim lRange As frmDateRange = CType(aForm, frmDateRange)
-                             lRange.DateTimePickerFrom.Value = Today.AddDays(20)
-                             lRange.DateTimePickerTo.Value = Today.AddDays(10)
-                             lRange.btnOK.PerformClick()
-                             lRange.DateTimePickerFrom.Value = Today.AddDays(5)
-                             lRange.btnOK.PerformClick()
-                         End Sub, lMessages)
-            Assert.Equal({"Invalid Date Range - the 'from' date is after the 'to' date!"}, lMessages)
+            Dim lRange As frmDateRange = Nothing
+            For Each lFrom As Integer In New Integer() {20, 5}
+                UI.WithModal(Sub() lPage.comTime.SelectedIndex = 7,
+                             Sub(aForm)
+                                 lRange = CType(aForm, frmDateRange)
+                                 lRange.DateTimePickerFrom.Value = Today.AddDays(20)
+                                 lRange.DateTimePickerTo.Value = Today.AddDays(10)
+                                 lRange.btnOK.PerformClick()
+                                 lRange.DateTimePickerFrom.Value = Today.AddDays(lFrom)
+                                 If lFrom > 10 Then lRange.btnCancel.PerformClick() Else lRange.btnOK.PerformClick()
+                             End Sub, lMessages)
+                Assert.True(lRange.IsDisposed)
+                If lFrom > 10 Then Assert.Equal(Expected("Current Account", Today, Today.AddMonths(1)), Drawn(lPage))
+            Next
+            Assert.Equal(2, lMessages.Count)
+            Assert.Equal("Invalid Date Range - the 'from' date is after the 'to' date!", lMessages(0))
             Assert.Equal(Expected("Current Account", Today.AddDays(5), Today.AddDays(10)), Drawn(lPage))
         End Sub)
     End Sub
@@ -146,10 +152,8 @@ Public Class ReportTests
             lPage.comList.SelectedIndex = 2
             Tick(lPage, "Savings Account")
             lPage.btnUpdateReport.PerformClick()
-            Dim lDates As New List(Of Date)
-            For Each lLine As String In lPage.rtbOutput.Lines
-                If IsDate(lLine.Split(ControlChars.Tab)(0)) Then lDates.Add(CDate(lLine.Split(ControlChars.Tab)(0)))
-            Next
+            Dim lDatesShown As Func(Of List(Of Date)) = Function() lPage.rtbOutput.Lines.Select(Function(aLine) aLine.Split(ControlChars.Tab)(0)).Where(Function(aText) IsDate(aText)).Select(Function(aText) CDate(aText)).ToList()
+            Dim lDates As List(Of Date) = lDatesShown()
             Assert.Equal(GlobalObj.Accounts("Savings Account", True).TransactionCount, lDates.Count)
             Assert.Equal(lDates.OrderBy(Function(aDate) aDate), lDates)
 
@@ -158,6 +162,17 @@ Public Class ReportTests
             UI.WithModal(Sub() lPage.btnPrinter.PerformClick(), Sub(aForm) UI.Later(AddressOf aForm.Close))
             Assert.InRange(lPages.Count, 2, 20)
             Assert.Equal(lPages.Count - 1, lPages.IndexOf(False))
+
+            Dim lRange As frmDateRange = Nothing
+            UI.WithModal(Sub() lPage.btnNewDateRange.PerformClick(),
+                         Sub(aForm)
+                             lRange = CType(aForm, frmDateRange)
+                             UI.Pick(lRange.comDateRangeType, "Up To")
+                             lRange.DateTimePickerTo.Value = lDates(lDates.Count \ 2)
+                             lRange.btnOK.PerformClick()
+                         End Sub)
+            Assert.True(lRange.IsDisposed)
+            Assert.Equal(lDates.Where(Function(aDate) aDate <= lDates(lDates.Count \ 2)), lDatesShown())
         End Sub)
     End Sub
 
