@@ -702,8 +702,8 @@ Public Class Account
                     dr.Item(4) = strAmntW
                     dr.Item(5) = Format(decBalance, "0.00")
                     dr.Item(6) = objTrans.TransactionID
-                    dr.Item(7) = objTrans.TransferAccountID
-                    dr.Item(8) = objTrans.TransferTransID
+                    dr.Item(7) = objTrans.TransferTransID
+                    dr.Item(8) = objTrans.TransferAccountID
 
                 Case TransBrowseLayoutEnum.ShowNet
                     dr.Item(0) = CStr(IIf(objTrans.TransStatus > 0, True, False))
@@ -719,8 +719,8 @@ Public Class Account
                     dr.Item(3) = Format(objTrans.Amount, "0.00")
                     dr.Item(4) = Format(decBalance, "0.00")
                     dr.Item(5) = objTrans.TransactionID
-                    dr.Item(6) = objTrans.TransferAccountID
-                    dr.Item(7) = objTrans.TransferTransID
+                    dr.Item(6) = objTrans.TransferTransID
+                    dr.Item(7) = objTrans.TransferAccountID
             End Select
             objTrans = Nothing
             dt.Rows.Add(dr)

@@ -454,10 +454,10 @@ Public Class CalendarMonth
         'Create a label for each entry
         Try
             For iCtr = 1 To labelEntry.GetUpperBound(0)
-                ' Labels from the last update stay on their day panels, and blanking their text is
-                ' what takes old entries off screen. On the first call labelEntry is Nothing and
-                ' the Try absorbs the error.
-                labelEntry(iCtr).Text = ""
+                ' Labels from the last update are disposed, which takes them off their day panels;
+                ' new ones are made below. On the first call labelEntry is Nothing and the Try
+                ' absorbs the error.
+                labelEntry(iCtr).Dispose()
             Next
         Catch
         End Try

@@ -414,8 +414,9 @@ End Class
         'Add contact record to database
         Try
 
-            ' Only rows of this RefType are deleted and reinserted. Saving a supplier leaves
-            ' customer rows as they were.
+            ' Only rows of this RefType are deleted and reinserted, together or not at all. Saving
+            ' a supplier leaves customer rows as they were.
+            aDbAccess.BeginTrans()
             aDbAccess.ExecuteNonQuery("DELETE * FROM ContactDetails WHERE RefType=" & aRefType)
             For i = 0 To List.Count - 1
                 With CType(List.Item(i), ContactDetail)
@@ -436,8 +437,10 @@ End Class
                     End If
                 End With
             Next
+            aDbAccess.CommitTrans()
         Catch
-            ' Any failure is reported only as False.
+            ' Any failure is reported only as False, and the rows of the file are left as they were.
+            aDbAccess.RollbackTrans()
             Return False
         End Try
         Return True
@@ -659,6 +662,7 @@ End Class
         Try
             ' Deletes and rewrites only the rows of this RefType, leaving the other type
             ' untouched.
+            aDbAccess.BeginTrans()
             aDbAccess.ExecuteNonQuery("DELETE * FROM ContactNums WHERE RefType=" & aRefType)
             For i = 0 To List.Count - 1
                 With CType(List.Item(i), ContactNum)
@@ -673,8 +677,10 @@ End Class
                     End If
                 End With
             Next
+            aDbAccess.CommitTrans()
         Catch
-            ' Any failure is reported only as False.
+            ' Any failure is reported only as False, and the rows of the file are left as they were.
+            aDbAccess.RollbackTrans()
             Return False
         End Try
         Return True

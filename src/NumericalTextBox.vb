@@ -16,10 +16,12 @@ Public Class NumericalTextBox
 
     ''' <summary>
     ''' Val reads only the leading number and gives 0 for empty text. An out-of-range value, pasted
-    ''' text included, reverts to the text saved at the last key press.
+    ''' text included, reverts to the text saved at the last key press. A value below the minimum
+    ''' counts only once it has as many characters as the minimum, so that it can be typed digit by
+    ''' digit.
     ''' </summary>
     Protected Overrides Sub OnTextChanged(ByVal e As System.EventArgs)
-        If Val(Text) < mMinValue Or Val(Text) > mMaxValue Then
+        If (Val(Text) < mMinValue And Text.Length >= CStr(mMinValue).Length) Or Val(Text) > mMaxValue Then
             Text = TextBeforeKeyPress
         End If
         MyBase.OnTextChanged(e)

@@ -319,6 +319,7 @@ Public Class QIF
                 End If
             End If
         Next
+        Return True
     End Function
 
     ''' <summary>

@@ -381,7 +381,7 @@
 		If Not IsNothing(mEndDate) Then dMaxValueDate = mEndDate
 		' An end date before 1900, such as an unset Date, is treated as no end date.
 		If dMaxValueDate.Year < 1900 Then dMaxValueDate = DateValue("1/1/3001")
-		If mFrequencyID = Freq.OneOff And (dNextTrans.Date <> mStartDate) Then	' If it is a one-only occurence and a one-only has already been
+		If mFrequencyID = Freq.OneOff And (dNextTrans.Date <> mStartDate.Date) Then	' If it is a one-only occurence and a one-only has already been
 			' entered, it shouldn't happen again.
 			TransOK = False
 		ElseIf dNextTrans.Date <= mLastCalcDate.Date Then ' Check that the next trans date is after the last calc date
@@ -500,7 +500,7 @@
 		While (Not TransOK) And (dCalcDate <= aDate)
 			If Not CalculateFutureTransVars(IgnoreExceptions, (iCount + 1)) Then
 				TransOK = True
-			ElseIf dCalcDate <= mFutureTransDate Then
+			ElseIf mFutureTransDate.Date <= aDate.Date Then
 				ReDim Preserve iFutureDates(iCount)
 				iFutureDates(iCount) = mFutureTransDate.ToShortDateString
 				iCount = iCount + 1

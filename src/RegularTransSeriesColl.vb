@@ -272,7 +272,7 @@ Imports System.Windows.Forms
             lReg = CType(List(i), RegularTransSeries)
             'AutoEntryDays - this indicates the number of days that an item will automatically be entered to the diary when the program is ran.
             'Eg. 0 means that if a pay credit appears and is dated today, it will automatically be entered into the diary. Just means that it won't have to be manually entered. -1 means nothing
-            'is entered automatically and has to be done manually as before. 1 (or more) will enter the pay credit if itis due in 1 (or more) days i.e. tomorrow.
+            'is entered automatically and has to be done manually as before. 1 (or more) will enter the pay credit 1 (or more) days after it is due, as the entry form offers.
             If lReg.AutoEntryDays >= 0 Then
                 lFinished = False
                 lOccurrence = 0
@@ -379,14 +379,13 @@ Imports System.Windows.Forms
         Dim lReg As RegularTransSeries
 
         ' Runs backwards so a removal does not shift entries still to be visited, and stops at
-        ' index 1 so the first entry is never pruned. Remove() calls DumpDataToDatabase() again,
-        ' so each pruned series triggers a nested full write through a new connection to the
-        ' current file before this pass goes on.
+        ' index 1 so the first entry is never pruned. The series is taken from the list alone, as
+        ' Remove() would run this dump again, and prune the entries still to be visited.
         For i = Me.List.Count - 1 To 1 Step -1 'I know, weird. Counting from 1 not 0. This is because - for some reason, the series with a series ID of 0 pollutes the future entries. Possibly
             'exists as a figment of the leftovers of LoadDataFromDatabase, when the dud 0 series with no fields defined is causing havoc.
             lReg = CType(List(i), RegularTransSeries)
             If lReg.CalculateFutureTransVars(False, 1) = False Then 'Zero (or negative) occurrences i.e. it doesn't start until in the future.
-                Remove(i)
+                List.RemoveAt(i)
             End If
             lReg = Nothing
         Next

@@ -610,7 +610,8 @@ Public Class Banks
             With aDbAccess
                 ' The table is emptied and rebuilt from the in-memory list, so the list is the
                 ' only source of truth. A bank missing from the list is gone from the table after
-                ' this call.
+                ' this call. Should an insert fail, the table is left as it was.
+                .BeginTrans()
                 .ExecuteNonQuery("DELETE * FROM Banks")
                 'Start inserting
                 Dim aSQLbanks(1) As String
@@ -629,6 +630,8 @@ Public Class Banks
                     aNewValue(1) = """" & Replace(aBank.Title, """", """""") & """"
                     .ExecuteNonQuery(.CreateSQLStatement("INSERT", TABLENAME, aSQLbanks, aNewValue, ""))
                 Next
+                ' Committed before the contacts, which are written through connections of their own.
+                .CommitTrans()
 
 
                 'Now the contact details information
@@ -659,8 +662,10 @@ Public Class Banks
 
             End With
         Catch err As Exception
-            ' Any exception returns False, and whatever was already deleted or inserted stays as
-            ' it is.
+            ' Any exception returns False, with the suspending of dumps ended as it was on entry.
+            ' The banks not yet committed are undone; contacts already written stay as they are.
+            aDbAccess.RollbackTrans()
+            GlobalObj.SuspendDatabaseDump = False
             Return False
         End Try
         Return True

@@ -12,6 +12,7 @@ Public Class clsAccessDatabase
     Private mPassword As String = ""
     Private mQueryString As String = ""
     Private mConnection As ADODB.Connection
+    Private mInTransaction As Boolean
 
 #Region "Properties"
     Default Public WriteOnly Property CurrentFileName(ByVal aPassword As String) As String
@@ -45,6 +46,29 @@ Public Class clsAccessDatabase
     Public Sub CloseDBConnection()
         If Not IsNothing(mConnection) Then mConnection.Close()
         mConnection = Nothing
+    End Sub
+#End Region
+
+#Region "Transactions"
+    ''' <summary>
+    ''' The statements from here to CommitTrans are kept or undone together.
+    ''' </summary>
+    Public Sub BeginTrans()
+        mConnection.BeginTrans()
+        mInTransaction = True
+    End Sub
+
+    Public Sub CommitTrans()
+        mConnection.CommitTrans()
+        mInTransaction = False
+    End Sub
+
+    ''' <summary>
+    ''' Undoes the statements since BeginTrans; with no transaction pending it does nothing.
+    ''' </summary>
+    Public Sub RollbackTrans()
+        If mInTransaction Then mConnection.RollbackTrans()
+        mInTransaction = False
     End Sub
 #End Region
 

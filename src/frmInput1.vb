@@ -305,6 +305,10 @@ Public Class frmInput1
 
         ' Offers to save pending edits before ResetForm clears the controls they were typed into.
         CheckForSaveChanges()
+        If ChangesToSave Then
+            SuppressEvents = False
+            Exit Sub
+        End If
 
         ' Must run before txtNewName is cleared below, since the account reset reads it.
         ResetForm()
@@ -423,7 +427,7 @@ Public Class frmInput1
 #Region "save changes"
     ''' <summary>
     ''' Asks only when edits are pending. Either answer ends with the controls refilled from the
-    ''' current selection, so "No" discards the edits.
+    ''' current selection, so "No" discards the edits; a refused save leaves them pending.
     ''' </summary>
     Private Sub CheckForSaveChanges()
         Dim tSuppress_Events As Boolean
@@ -450,6 +454,12 @@ Public Class frmInput1
                 ' the save goes to the edited entry.
                 tIndex = lstEntries.SelectedIndex
                 SaveCurrentValuesToGlobalObj()
+                ' A refused save goes back to the edited entry with the edits, to be corrected.
+                If ChangesToSave Then
+                    lstEntries.SelectedValue = CallByName(CurrentValues, lstEntries.ValueMember, CallType.Get)
+                    SuppressEvents = tSuppress_Events
+                    Exit Sub
+                End If
                 ' The save rebinds the list and selects the saved entry. This puts the selection
                 ' back on the user's position, clamped to the list size: index 5 in a list of 3
                 ' becomes 2, and -1 stays -1.
@@ -811,8 +821,9 @@ Public Class frmInput1
         End Select
     End Sub
     Private Sub frm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' Prompts only when something is pending. The form closes whichever answer is given.
+        ' Prompts only when something is pending. The form stays open only when a save is refused.
         If ChangesToSave = True Then CheckForSaveChanges()
+        e.Cancel = ChangesToSave
     End Sub
     ''' <summary>
     ''' Has the same effect as Controls_Changed, for the contact number control.

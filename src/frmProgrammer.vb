@@ -444,7 +444,7 @@ Public Class frmProgrammer
 
     End Sub
 
-    Private Sub chkTransactions_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkTransactions_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkTransactions.CheckedChanged, chkAccounts.CheckedChanged
 
         If chkTransactions.Checked = True Then chkAccounts.Checked = True
 

@@ -766,7 +766,7 @@ Partial Class frmRegularEntry
         '
         'frmRegularEntry
         '
-        Me.AcceptButton = Me.btnCancel
+        Me.AcceptButton = Me.btnOK
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.ClientSize = New System.Drawing.Size(550, 404)

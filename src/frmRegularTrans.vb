@@ -221,8 +221,8 @@ Public Class frmRegularTrans
 
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         Dim dr As DialogResult = New DialogResult()
-        ' Acts on the grid's current row; the button is enabled only when exactly one row is
-        ' ticked.
+        ' Acts on the grid's current row, which CheckButtonStatus sets to the one ticked row; the
+        ' button is enabled only when exactly one row is ticked.
         Dim cFrm As New frmRegularEntry(Me.getRowSeriesID(Me.DataGrid1.CurrentRowIndex))
 
         dr = cFrm.ShowDialog
@@ -240,7 +240,8 @@ Public Class frmRegularTrans
         If MessageBox.Show("Delete all scheduled transactions?", "Delete All", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             Dim i As Integer
             Dim iMax As Integer = GlobalObj.RegularTransSeries.Count - 1
-            For i = 0 To iMax
+            ' From the last down, as each removal moves the series after it up one place.
+            For i = iMax To 0 Step -1
                 GlobalObj.RegularTransSeries.Remove(i)
             Next
             Call LoadGrid()
@@ -334,6 +335,7 @@ Public Class frmRegularTrans
     Private Sub CheckButtonStatus()
         Dim i As Integer
         Dim sItemsSelected As Object = 0
+        Dim iTickedRow As Integer
 
         ' Any error while counting stops the count at the rows counted so far, and the buttons are
         ' set from that.
@@ -341,10 +343,13 @@ Public Class frmRegularTrans
             For i = 0 To CType(Me.DataGrid1.DataSource, DataTable).DefaultView.Count - 1
                 If Me.getRowSelect(i) Then
                     sItemsSelected = sItemsSelected + CObj(1)
+                    iTickedRow = i
                 End If
             Next
         Catch
         End Try
+        ' Edit and Delete act on the current row, so a single tick makes its row the current one.
+        If sItemsSelected = CObj(1) Then Me.DataGrid1.CurrentRowIndex = iTickedRow
 
         ' Enter works on one or more ticked rows; Delete and Edit need exactly one.
         Me.btnEnter.Enabled = (sItemsSelected > CObj(0))

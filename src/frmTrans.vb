@@ -295,7 +295,8 @@ Public Class frmTrans
             Call ColourPanel(panelOptions)
             panelOptions.Style.ContainerStyle.BaseColor = .SchemeColor(.CurrentColorScheme, 0)
         End With
-        If mDisplayTransOnly = False Then
+        ' An account asked for by New is kept.
+        If mDisplayTransOnly = False And UseRegistryDefaultAccount Then
             mCurrentAccountID = GlobalObj.Accounts(0).AccountID
         End If
         GlobalObj.Accounts.Sort()

@@ -390,25 +390,25 @@ Module modMain
 
 			' ADD REGULAR TRANSACTIONS TO CURRENT ACCOUNT
 
-			Dim aTSE As New RegularTransSeries(0, 1, 22, DateValue("28/01/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Quarterly, 1856.65, -1)
-			' The date strings are day-first and DateValue parses them with the current culture.
-			' 01/01/3001 serves as the end date. Positive amounts are income and negative ones are
-			' payments.
+			Dim aTSE As New RegularTransSeries(0, 1, 22, DateSerial(2005, 1, 28), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Quarterly, 1856.65, -1)
+			' The start dates are built from their year, month and day, whatever this machine's
+			' date format. 01/01/3001 serves as the end date. Positive amounts are income and
+			' negative ones are payments.
 			.RegularTransSeries.AddEditTransSeries(aTSE)
 
-			aTSE = New RegularTransSeries(0, 1, 3, DateValue("14/01/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Monthly, -53.23, -1)
+			aTSE = New RegularTransSeries(0, 1, 3, DateSerial(2005, 1, 14), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Monthly, -53.23, -1)
 			.RegularTransSeries.AddEditTransSeries(aTSE)
 
-			aTSE = New RegularTransSeries(0, 1, 4, DateValue("19/01/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Monthly, -34.6, -1)
+			aTSE = New RegularTransSeries(0, 1, 4, DateSerial(2005, 1, 19), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Monthly, -34.6, -1)
 			.RegularTransSeries.AddEditTransSeries(aTSE)
 
-			aTSE = New RegularTransSeries(0, 1, 15, DateValue("21/01/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Monthly, -13.45, -1)
+			aTSE = New RegularTransSeries(0, 1, 15, DateSerial(2005, 1, 21), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Monthly, -13.45, -1)
 			.RegularTransSeries.AddEditTransSeries(aTSE)
 
-			aTSE = New RegularTransSeries(0, 1, 13, DateValue("3/01/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Fortnightly, -9.99, -1)
+			aTSE = New RegularTransSeries(0, 1, 13, DateSerial(2005, 1, 3), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Fortnightly, -9.99, -1)
 			.RegularTransSeries.AddEditTransSeries(aTSE)
 
-			aTSE = New RegularTransSeries(0, 1, 17, DateValue("18/01/2005"), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Monthly, -45.5, -1)
+			aTSE = New RegularTransSeries(0, 1, 17, DateSerial(2005, 1, 18), DateValue("01/01/3001"), DateValue(CStr(Now)), "", 0, Freq.Monthly, -45.5, -1)
 			.RegularTransSeries.AddEditTransSeries(aTSE)
 
 			.SuspendDatabaseDump = False

@@ -48,6 +48,18 @@ Public Class FileTests
             GlobalObj = New GlobalObject()
             Assert.Equal("", MainForm.OpenMoneyFile(New RegistryValues(GlobalObj.MainApp.Title, False).RecentFile(0), ""))
             Assert.Equal(lSummary, Summary())
+
+            ' On a machine whose dates are month first.
+            Dim lCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            Try
+                GlobalObj.MainApp.ExampleFilenameAndPath = NewFileName()
+                Assert.Equal("", MainForm.CreateExampleFile())
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = lCulture
+            End Try
+            Assert.Equal({#1/28/2005#, #1/14/2005#, #1/19/2005#, #1/21/2005#, #1/3/2005#, #1/18/2005#},
+                         GlobalObj.RegularTransSeries.Cast(Of RegularTransSeries)().Select(Function(aSeries) aSeries.StartDate))
         End Sub)
     End Sub
 

@@ -53,6 +53,16 @@ Public Class InputTests
             Assert.Equal({"You can only create a bank with a new name, a bank called 'Northern Bank' already exists!"},
                          UI.Answer(Sub() AddEntry(lPage, "Northern Bank"), DialogResult.OK))
 
+            SelectEntry(lPage, "Southern Bank")
+            lPage.txtNameType1.Text = "Northern Bank"
+            lPage.txtAddress1.Text = "2 Low Street"
+            Assert.Equal({"You have made changes to the bank - do you want to save these changes?", "This name is already in use, please specifiy a unique name before proceeding."},
+                         UI.Answer(Sub() SelectEntry(lPage, "Bank of England"), DialogResult.Yes, DialogResult.OK))
+            Assert.Equal({"Southern Bank", "2 Low Street"}, {lPage.lstEntries.Text, lPage.txtAddress1.Text})
+            lPage.txtNameType1.Text = "Southern Bank"
+            lPage.btnSaveChangesType1.PerformClick()
+            Assert.Equal("2 Low Street", GlobalObj.Banks("Southern Bank", True).Address1)
+
             SelectEntry(lPage, "Northern Bank")
             lPage.txtAddress2.Text = "Belfast"
             Assert.Equal({"You have made changes to the bank - do you want to save these changes?"},

@@ -101,8 +101,19 @@ Public Class RegularTests
             Assert.Equal({Today.AddDays(3).ToString(), "Savings Account", "Weekly", "250.00"},
                          {Rows(lPage)(RowOf(lPage, "Lodger"))("FutureDate").ToString(), Rows(lPage)(RowOf(lPage, "Lodger"))("Account"), Rows(lPage)(RowOf(lPage, "Lodger"))("Frequency"), Rows(lPage)(RowOf(lPage, "Lodger"))("Amount")})
 
-            UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "Lodger"), 1)
-            EnterSeries(lPage.btnEdit, Sub(aForm) aForm.txtAmount.Text = "275")
+            ' Ctrl-clicking the current row again leaves another row as the one ticked.
+            UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "Road tax"), 1)
+            Rows(lPage)(RowOf(lPage, "Lodger"))("Select") = True
+            Rows(lPage)(RowOf(lPage, "Road tax"))("Select") = False
+            Cursor.Position = lPage.DataGrid1.PointToScreen(New Point(5, 5))
+            UI.Raise(lPage.DataGrid1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            UI.WithModal(Sub() lPage.btnEdit.PerformClick(),
+                         Sub(aForm)
+                             Dim lEntry As frmRegularEntry = CType(aForm, frmRegularEntry)
+                             lEntry.txtAmount.Text = "275"
+                             lEntry.txtAmount.Focus()
+                             UI.PressKey(lEntry.txtAmount, Keys.Enter)
+                         End Sub)
             UI.ClickCell(lPage.DataGrid1, RowOf(lPage, "Road tax"), 1)
             Assert.Equal({"Are you sure you want to delete this series of scheduled transactions?"}, UI.Answer(Sub() lPage.btnDelete.PerformClick(), DialogResult.Yes))
 
@@ -114,6 +125,15 @@ Public Class RegularTests
                              {.Amount.ToString(), .NumPayments.ToString(), .FrequencyID.ToString(), .AccountID.ToString(), .CategoryID.ToString(), .StartDate.ToString()})
                 Assert.Equal(4, .FutureDatesArray(False).Length)
             End With
+
+            ' Two series that have ended go at the next save, and the others stay.
+            GlobalObj.SuspendDatabaseDump = True
+            For Each lComment As String In New String() {"Old rent", "Old loan"}
+                GlobalObj.RegularTransSeries.AddEditTransSeries(New RegularTransSeries(0, 1, 1, #1/1/2020#, #6/1/2020#, #6/1/2020#, lComment, 0, Freq.Monthly, -5D, -1))
+            Next
+            GlobalObj.SuspendDatabaseDump = False
+            Assert.True(GlobalObj.RegularTransSeries.DumpDataToDatabase(""))
+            Assert.Equal(7, GlobalObj.RegularTransSeries.Count)
         End Sub)
     End Sub
 
@@ -228,13 +248,16 @@ Public Class RegularTests
             Assert.Equal("Calendar", MainForm.lblCurrentPage.Text)
             Assert.Equal({Today.Month, 2, 1}, {lCalendar.DisplayMonth, lCalendar.NumberOfEntriesOnDate(lDay), lCalendar.NumberOfEntriesOnDate(lDay.AddMonths(1))})
 
+            Dim lLabels As Func(Of Integer) = Function() lCalendar.panelBack.Controls.Cast(Of Control)().Sum(Function(aPanel) aPanel.Controls.Count)
             UI.Raise(lCalendar.picNext, "OnClick", EventArgs.Empty)
             Assert.Equal(lDay.Month, lCalendar.DisplayMonth)
+            Dim lLabelsShown As Integer = lLabels()
             UI.Raise(lCalendar.picPrev, "OnClick", EventArgs.Empty)
             UI.Raise(lCalendar.picPrev, "OnClick", EventArgs.Empty)
             Assert.Equal(Today.AddMonths(-1).Month, lCalendar.DisplayMonth)
             UI.Raise(lCalendar.picNext, "OnClick", EventArgs.Empty)
             UI.Raise(lCalendar.picNext, "OnClick", EventArgs.Empty)
+            Assert.Equal(lLabelsShown, lLabels())
 
             Dim lPanel As Control = Nothing
             For Each lControl As Control In lCalendar.panelBack.Controls
@@ -300,6 +323,7 @@ Public Class RegularTests
                 Next
                 Assert.Equal(lExpected(lFrequency), lDates)
             Next
+            Assert.Equal(1, New RegularTransSeries(1, 1, 1, Now, #1/1/3001#, #1/1/999#, "", 0, Freq.OneOff, -5D, -1).FutureDatesArray(True).Length)
             Dim lLimited As New RegularTransSeries(1, 1, 1, #1/31/2025#, #3/1/2025#, #1/1/999#, "", 0, Freq.Weekly, -5D, -1)
             Assert.Equal(5, lLimited.FutureDatesArray(True).Length)
             lLimited = New RegularTransSeries(1, 1, 1, #1/31/2025#, #1/1/3001#, #2/7/2025#, "", 2, Freq.Weekly, -5D, -1)

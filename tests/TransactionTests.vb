@@ -204,6 +204,11 @@ Public Class TransactionTests
             Assert.Equal(lTo.TransactionID, lFrom.TransferTransID)
             Assert.Equal(lFrom.TransactionID, lTo.TransferTransID)
             Assert.Equal(GlobalObj.Accounts("Savings Account", True).AccountID, lFrom.TransferAccountID)
+            For Each lLayout As TransBrowseLayoutEnum In New TransBrowseLayoutEnum() {TransBrowseLayoutEnum.ShowDepWith, TransBrowseLayoutEnum.ShowNet}
+                Dim lRows As DataView = GlobalObj.Accounts("Current Account", True).CreateTransListDataSource(lLayout).DefaultView
+                lRows.RowFilter = "Hidden_TransactionID = " & lFrom.TransactionID
+                Assert.Equal({lTo.TransactionID, lFrom.TransferAccountID}, {CInt(lRows(0)("Hidden_TransferTransID")), CInt(lRows(0)("Hidden_TransferAccountID"))})
+            Next
         End Sub)
     End Sub
 

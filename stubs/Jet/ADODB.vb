@@ -41,6 +41,21 @@ Namespace ADODB
         End Sub
 
         ''' <summary>
+        ''' A transaction still pending when the connection closes is undone.
+        ''' </summary>
+        Public Sub BeginTrans()
+            ExecuteSqlite("BEGIN")
+        End Sub
+
+        Public Sub CommitTrans()
+            ExecuteSqlite("COMMIT")
+        End Sub
+
+        Public Sub RollbackTrans()
+            ExecuteSqlite("ROLLBACK")
+        End Sub
+
+        ''' <summary>
         ''' Runs one Jet statement. Every row it returns is read at once, so no lock is held on the
         ''' file between calls.
         ''' </summary>
