@@ -359,11 +359,11 @@ Public Class Account
         ' date we want to get (probably today). This startpoint is going to be aCalcStartDate
         ' and aCalcStartBalance, which has probably been passed in from a recently calculated
         ' value we already know.  
-        Dim calcStartIndx As Integer = 0
+        Dim calcStartIndx As Integer = TransactionCollection.Count
 
         ' So, to find that point, we look for the first transaction that exists
         ' after aCalcStartDate. All transaction from then can be used in the
-        ' calculation from aCalcStartBalance (see above)
+        ' calculation from aCalcStartBalance (see above); with none, nothing is added.
         For i = 0 To TransactionCollection.Count - 1
             ' The first transaction dated on or after the start date marks where adding begins.
             ' Anything earlier is taken to be already included in aCalcStartBalance.
@@ -480,9 +480,9 @@ Public Class Account
         For transIndx = 0 To TransactionCollection.Count - 1
             transaction = TransactionCollection.Item(transIndx)
             bAdd = False
-            ' The end date is inclusive. The start check drops the time of day, so anything on the
-            ' start date counts.
-            If transaction.EntryDate.Date >= aStartDate.Date And transaction.EntryDate <= aEndDate.Date Then
+            ' Both dates are inclusive. The checks drop the time of day, so anything on the start
+            ' or end date counts.
+            If transaction.EntryDate.Date >= aStartDate.Date And transaction.EntryDate.Date <= aEndDate.Date Then
                 Select Case aType
                     Case TransType.All
                         bAdd = True
@@ -516,7 +516,7 @@ Public Class Account
             bAdd = False
             ' Only show if the category matches the category wanted
             If transaction.CategoryID = aCategoryID Then
-                If transaction.EntryDate.Date >= aStartDate.Date And transaction.EntryDate <= aEndDate.Date Then
+                If transaction.EntryDate.Date >= aStartDate.Date And transaction.EntryDate.Date <= aEndDate.Date Then
                     Select Case aType
                         Case TransType.All
                             bAdd = True
@@ -563,7 +563,7 @@ Public Class Account
                         ' once, or a group ID repeats, the transaction's amount is still added
                         ' only once.
                         If transaction.CategoryID = GlobalObj.CatGroups.Item(catGroupIndx).CatLinkID(catLinkIndx) Then
-                            If transaction.EntryDate.Date >= aStartDate.Date And transaction.EntryDate <= aEndDate.Date Then
+                            If transaction.EntryDate.Date >= aStartDate.Date And transaction.EntryDate.Date <= aEndDate.Date Then
                                 Select Case aType
                                     Case TransType.All
                                         bAdd = True
@@ -708,9 +708,10 @@ Public Class Account
                 Case TransBrowseLayoutEnum.ShowNet
                     dr.Item(0) = CStr(IIf(objTrans.TransStatus > 0, True, False))
                     dr.Item(1) = objTrans.EntryDate
-                    ' This layout tests only for zero. Any non-zero ID, negative ones included,
-                    ' goes to the category lookup.
-                    If objTrans.CategoryID = 0 Then
+                    ' As in the other layout, a negative ID marks a split and zero means none.
+                    If objTrans.CategoryID < 0 Then
+                        dr.Item(2) = "** Multiple Split **"
+                    ElseIf objTrans.CategoryID = 0 Then
                         dr.Item(2) = "N/A"
                     Else
                         dr.Item(2) = GlobalObj.Categories.Item(Format(objTrans.CategoryID, "")).Title

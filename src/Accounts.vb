@@ -21,8 +21,10 @@ Imports System.Data.OleDb
     Private Const TRANSACTIONSPLITS_TABLENAME As String = "TransactionSplits"
 
     Private Sub Add(ByVal aAccount As Account)
-        ' Only a zero or negative ID is replaced. A positive ID is stored unchanged.
+        ' Only a zero or negative ID is replaced. A positive ID is stored unchanged, and new IDs
+        ' follow it.
         If aAccount.AccountID <= 0 Then aAccount.AccountID = getAndsetNextIncrementValue()
+        mLastIncrementValue = Math.Max(mLastIncrementValue, aAccount.AccountID)
         List.Add(aAccount)
         DumpDataToDatabase("")
     End Sub
@@ -399,8 +401,9 @@ Imports System.Data.OleDb
         sFields(10) = "SortCode"
         Try
             ' The whole table is rewritten: all rows are deleted, then one INSERT is run per
-            ' account in list order. If an insert throws, the method returns False and the rows
-            ' inserted so far stay.
+            ' account in list order. If an insert throws, the method returns False and the table
+            ' is left as it was.
+            aDbAccess.BeginTrans()
             aDbAccess.ExecuteNonQuery("DELETE * FROM " & TABLENAME)
             For iLoop = 0 To List.Count - 1
                 Dim th As Account = CType(List.Item(iLoop), Account)
@@ -410,10 +413,11 @@ Imports System.Data.OleDb
                     ' "Main" is written as "My ""Main""".
                     sNewFieldValues(1) = """" & Replace(.Title, """", """""") & """"
                     sNewFieldValues(2) = CStr(.CurrencyID)
-                    sNewFieldValues(3) = CStr(.OpeningBalance)
+                    ' Str writes numbers with a full stop whatever this machine's decimal separator.
+                    sNewFieldValues(3) = Str(.OpeningBalance)
                     sNewFieldValues(4) = """" & Replace(.Comment, """", """""") & """"
                     sNewFieldValues(5) = CStr(.AccountStatus)
-                    sNewFieldValues(6) = CStr(.MinBalance)
+                    sNewFieldValues(6) = Str(.MinBalance)
                     sNewFieldValues(7) = """" & Replace(.Abbreviation, """", """""") & """"
                     sNewFieldValues(8) = CStr(.BankID)
                     sNewFieldValues(9) = """" & Replace(.AccountNumber, """", """""") & """"
@@ -426,8 +430,10 @@ Imports System.Data.OleDb
             'This should not happen
             aDbAccess.ExecuteNonQuery("DELETE FROM " & TRANSACTIONS_TABLENAME & " WHERE AccountID NOT IN (SELECT AccountID FROM " & TABLENAME & ")")
             aDbAccess.ExecuteNonQuery("DELETE FROM " & TRANSACTIONSPLITS_TABLENAME & " WHERE AccountID NOT IN (SELECT AccountID FROM " & TABLENAME & ")")
+            aDbAccess.CommitTrans()
 
         Catch ex As Exception
+            aDbAccess.RollbackTrans()
             Return False
         End Try
         Return True

@@ -97,8 +97,7 @@ Public Class CatGroups
 
             DumpDataToDatabase("")
         Catch
-            this.CatLinkArray = Nothing
-            DumpDataToDatabase("")
+            ' A link index outside the group leaves its links as they were.
         End Try
         this = Nothing
     End Sub
@@ -198,7 +197,9 @@ Public Class CatGroups
         sDestination(2) = "Abbreviation"
         'Add category group records to database
         Try
-            ' Both tables are emptied and rewritten from the whole list on every save.
+            ' Both tables are emptied and rewritten from the whole list on every save, or left as
+            ' they were should a statement fail.
+            aDbAccess.BeginTrans()
             aDbAccess.ExecuteNonQuery("DELETE * FROM CategoryGroups")
             'Dump the data about the category groups themselves
             For i = 0 To List.Count - 1
@@ -230,7 +231,9 @@ Public Class CatGroups
                     Next
                 End With
             Next
+            aDbAccess.CommitTrans()
         Catch
+            aDbAccess.RollbackTrans()
             Return False
         End Try
         Return True

@@ -297,7 +297,8 @@ Public Class Categories
         Try
 
             ' The table is emptied and every category is inserted again, so the stored rows always
-            ' match the list exactly.
+            ' match the list exactly; should an insert fail, the table is left as it was.
+            aDbAccess.BeginTrans()
             aDbAccess.ExecuteNonQuery("DELETE * FROM Categories")
 
             For i = 0 To List.Count - 1
@@ -313,6 +314,8 @@ Public Class Categories
                     aDbAccess.ExecuteNonQuery(aDbAccess.CreateSQLStatement("INSERT", TABLENAME, lColName, lColValue, ""))
                 End With
             Next
+            ' Committed before the contacts, which are written through connections of their own.
+            aDbAccess.CommitTrans()
 
             'NOW SAVE THE CONTACT DETAILS
             Dim lContactDetails As New ContactDetails
@@ -339,7 +342,10 @@ Public Class Categories
             Next c
 
         Catch ex As Exception
-            ' Any failure while writing is reported only as False.
+            ' Any failure while writing is reported only as False, with the suspending of dumps
+            ' ended as it was on entry.
+            aDbAccess.RollbackTrans()
+            GlobalObj.SuspendDatabaseDump = False
             Return False
         End Try
 

@@ -188,6 +188,11 @@ Public Class DatabaseCreate
             AlterDatabasePassword = True
 
         Catch ex As Exception
+            ' A connection opened before the failure is closed, so the file is not left locked.
+            Try
+                objADODBConnection.Close()
+            Catch
+            End Try
             AlterDatabasePassword = False
         End Try
 

@@ -109,17 +109,16 @@ Public Class QIF
         i = 0
         fRead = New System.IO.StreamReader(mFileName)
         tempLine = fRead.ReadLine
-        ' ReadLine returns Nothing at the end of the file, and Nothing equals "" in Visual Basic.
-        ' So reading stops at the first blank line as well as at the end, and any lines after a
-        ' blank line are never imported.
-        While tempLine <> ""
+        ' ReadLine returns Nothing at the end of the file only; a blank line is kept, and skipped
+        ' as a line of unknown type.
+        While tempLine IsNot Nothing
             ReDim Preserve mQIFLines(i)
             mQIFLines(i) = tempLine
             i = i + 1
             tempLine = fRead.ReadLine
         End While
         fRead.Close()
-        mNumLines = i - 1
+        mNumLines = i
 
     End Sub
 
@@ -187,8 +186,8 @@ Public Class QIF
                 trn = New Transaction(AccountID, 0, _
                     TransStructure.EntryDate, TransStructure.Amount, TransStructure.Comment, TransStructure.Number, 0, 0, TransStructure.CategoryID, TransStructure.TransStatus)
                 GlobalObj.Accounts.Item(CurrentAccount, True).AddEditTransaction(trn)
-                ' ResetAllValues leaves CategoryID untouched. A record with no category (or payee)
-                ' line therefore keeps the previous record's category.
+                ' ResetAllValues clears CategoryID too, so a record with no category (or payee) line
+                ' has none.
                 TransStructure.ResetAllValues()
             ElseIf CurrentLine.LineType = LineType.DateLine Then
                 TransStructure.EntryDate = CType(CurrentLine.LineValue, Date)
@@ -284,7 +283,7 @@ Public Class QIF
                     'save transaction
                     trn = New Transaction(ID, 0, _
                         TransStructure.EntryDate, TransStructure.Amount, TransStructure.Comment, TransStructure.Number, 0, 0, TransStructure.CategoryID, 0)
-                    allTransactions.AddEditTransaction(trn, Nothing)
+                    GlobalObj.Accounts.Item(Format(ID)).AddEditTransaction(trn)
                     TransStructure.ResetAllValues()
                 End If
                 ' Cleared on every "^", so the next record is read as a transaction.
@@ -308,12 +307,12 @@ Public Class QIF
                     If mUseQIFpayeeForCategory = True Then
                         Continue For
                     End If
-                    TransStructure.CategoryID = getCategoryIDFromArray(CStr(CurrentLine.LineValue))
+                    TransStructure.CategoryID = GlobalObj.Categories.getCategoryID(CStr(CurrentLine.LineValue))
                 ElseIf CurrentLine.LineType = LineType.Payee Then
                     If mUseQIFpayeeForCategory = False Then
                         Continue For
                     End If
-                    TransStructure.CategoryID = getCategoryIDFromArray(CStr(CurrentLine.LineValue))
+                    TransStructure.CategoryID = GlobalObj.Categories.getCategoryID(CStr(CurrentLine.LineValue))
                 ElseIf CurrentLine.LineType = LineType.Comment Then
                     TransStructure.Comment = CType(CurrentLine.LineValue, String)
                 End If
@@ -323,8 +322,7 @@ Public Class QIF
     End Function
 
     ''' <summary>
-    ''' Returns Nothing when the file is empty or its first line is blank. ReadAndSaveFile treats
-    ''' that case as success.
+    ''' Returns Nothing when the file is empty. ReadAndSaveFile treats that case as success.
     ''' </summary>
     Private Function getLinesInArray() As Array
         'returns all the lines in the qif file in an array
@@ -332,7 +330,7 @@ Public Class QIF
         i = 0
         fRead = New System.IO.StreamReader(mFileName)
         tempLine = fRead.ReadLine
-        While tempLine <> ""
+        While tempLine IsNot Nothing
             ReDim Preserve tempArray(i)
             tempArray(i) = tempLine
             i = i + 1
@@ -377,6 +375,8 @@ Public Class QIF
                 iArrayCount = iArrayCount + 1
             End If
         Next
+        ' A file with no category lines has none to save.
+        If IsNothing(aTempArray) Then Return True
 
         If GlobalObj.Categories.SaveCategoryArrayToDatabase(aTempArray) = False Then
             RaiseSystemError(Nothing, "32", "Sorry, there has been a system error, please try again.")
@@ -520,12 +520,11 @@ Public Class QIF
         Private Sub ExtractType(ByVal sLine As String)
             'extracts the line type
             Dim c As String
-            If IsNothing(sLine) Then
+            If sLine = "" Then
                 mLineType = LineType.Unknown
                 Exit Sub
             End If
-            ' Lines are collected only up to the first empty line, so every line reaching here has
-            ' at least one character. UCase lets lower-case codes count as well.
+            ' UCase lets lower-case codes count as well.
             c = UCase(sLine.Chars(0))
             Select Case c
                 Case "^" : mLineType = LineType.LineSeperator
@@ -543,7 +542,7 @@ Public Class QIF
         End Sub
         Private Sub ExtractValue(ByVal sLine As String)
             'extracts the value for each line type enumeration
-            If IsNothing(sLine) Then
+            If sLine = "" Then
                 Exit Sub
             End If
             Dim aValue As String
@@ -691,13 +690,13 @@ Public Class QIF
 
         Private mNumberMaxSize As Integer
         ''' <summary>
-        ''' Clears the per-record fields between records. CategoryID and AccountID are not cleared
-        ''' here.
+        ''' Clears the per-record fields between records. AccountID is not cleared here.
         ''' </summary>
         Public Sub ResetAllValues()
             mEntryDate = DateValue("1/1/999")
             mAmount = 0
             mCategory = ""
+            mCategoryID = 0
             mTransStatus = 0
             mNumber = ""
             mComment = ""

@@ -304,8 +304,10 @@ Imports System.Windows.Forms
                 If lDiaryUpdated = True Then
                     lSuspendDump = GlobalObj.SuspendDatabaseDump
                     ' LastCalcDate moves to the last posted occurrence only after the loop, once
-                    ' per series, and only then is the collection written out.
+                    ' per series, and only then is the collection written out, with the dump
+                    ' switched on as for the transactions.
                     lReg.UpdateLastCalcDate(lThisFutureTransDate)
+                    GlobalObj.SuspendDatabaseDump = False
                     DumpDataToDatabase()
                     GlobalObj.SuspendDatabaseDump = lSuspendDump
                 End If
@@ -406,8 +408,8 @@ Imports System.Windows.Forms
 
         Try
             ' This is a full rewrite: every row is deleted and the whole collection is inserted
-            ' again. Any exception returns False, and rows already deleted or inserted stay as
-            ' they are.
+            ' again. Any exception returns False, and both tables are left as they were.
+            aDbAccess.BeginTrans()
             aDbAccess.ExecuteNonQuery("DELETE * FROM RegularTransSeries") 'First of all, delete all existing records.
             For i = 0 To List.Count - 1
                 lReg = CType(List(i), RegularTransSeries) 'Hack until hierarchy is corrected.
@@ -424,7 +426,7 @@ Imports System.Windows.Forms
                 lFieldValues(6) = """" & Replace(lReg.Comment, """", """""") & """"
                 lFieldValues(7) = lReg.NumPayments
                 lFieldValues(8) = lReg.FrequencyID
-                lFieldValues(9) = lReg.Amount
+                lFieldValues(9) = Str(lReg.Amount)
                 lFieldValues(10) = lReg.AutoEntryDays
                 aDbAccess.ExecuteNonQuery(aDbAccess.CreateSQLStatement("INSERT", TABLENAME, lFieldNames, lFieldValues, ""))
                 lReg = Nothing
@@ -454,12 +456,14 @@ Imports System.Windows.Forms
                     lFieldValues(4) = lRegularTransInd.AccountID
                     lFieldValues(5) = lRegularTransInd.CategoryID
                     lFieldValues(6) = """" & Replace(lRegularTransInd.Comment, """", """""") & """"
-                    lFieldValues(7) = lRegularTransInd.Amount
+                    lFieldValues(7) = Str(lRegularTransInd.Amount)
                     aDbAccess.ExecuteNonQuery(aDbAccess.CreateSQLStatement("INSERT", EXCEPTION_TABLENAME, lFieldNames, lFieldValues, ""))
                     lRegularTransInd = Nothing
                 Next
             Next
+            aDbAccess.CommitTrans()
         Catch Exp As Exception
+            aDbAccess.RollbackTrans()
             Return False
         End Try
         Return True

@@ -252,7 +252,8 @@ Public Class Transactions
         ' Access date literals are wrapped in #.
         SField(2) = "#" & aTransaction.EntryDate.ToString(GlobalObj.MainApp.SQLDateFormat) & "#"
         SAccessCols(3) = "Amount"
-        SField(3) = aTransaction.Amount
+        ' Str writes the amount with a full stop whatever this machine's decimal separator.
+        SField(3) = Str(aTransaction.Amount)
         SAccessCols(4) = "Comment"
         ' Embedded quotes are doubled inside the quoted literal: He said "hi" is written as "He
         ' said ""hi""".
@@ -300,7 +301,7 @@ Public Class Transactions
             ' With zero splits, the delete above leaves this transaction with no split rows.
             For C1 = 0 To aTransaction.SplitCount - 1
                 SField(2) = aTransaction.Split(C1).CategoryID
-                SField(3) = aTransaction.Split(C1).Amount
+                SField(3) = Str(aTransaction.Split(C1).Amount)
                 SField(4) = """" & Replace(aTransaction.Split(C1).Comment, """", """""") & """"
                 .ExecuteNonQuery(.CreateSQLStatement("INSERT", TABLENAME_SPLITS, SAccessCols, SField))
             Next C1
@@ -369,6 +370,7 @@ Public Class Transactions
                 tAccountID = CType(List.Item(0), Transaction).AccountID
             End If
 
+            aDbAccess.BeginTrans()
             aDbAccess.ExecuteNonQuery("DELETE * FROM Transactions WHERE AccountID=" & tAccountID)
 
             Dim tTrans As Transaction
@@ -380,7 +382,7 @@ Public Class Transactions
                 SField(0) = tTrans.TransactionID
                 SField(1) = tTrans.AccountID
                 SField(2) = "#" & tTrans.EntryDate.ToString(GlobalObj.MainApp.SQLDateFormat) & "#"
-                SField(3) = tTrans.Amount
+                SField(3) = Str(tTrans.Amount)
                 SField(4) = """" & Replace(tTrans.Comment, """", """""") & """"
                 SField(5) = """" & Replace(tTrans.ChequeNumber, """", """""") & """"
                 SField(6) = tTrans.TransferTransID
@@ -393,9 +395,11 @@ Public Class Transactions
                 tTrans = Nothing
 
             Next C1
+            aDbAccess.CommitTrans()
 
         Catch e As System.Exception
-            ' Any failure returns False. The delete and some inserts may already have run.
+            ' Any failure returns False, and the account's rows are left as they were.
+            aDbAccess.RollbackTrans()
             Return (False)
         End Try
 

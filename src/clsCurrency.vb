@@ -101,7 +101,7 @@ Imports System.Data.OleDb
             FieldNames(2) = "InternationalAbb"
             FieldValues(2) = """" & Replace(mInternationalAbb, """", """""") & """"
             FieldNames(3) = "ExchangeRate"
-            FieldValues(3) = CStr(mExchangeRate)
+            FieldValues(3) = Str(mExchangeRate)
 
             Dim objDatabaseAccess As New clsAccessDatabase
             With objDatabaseAccess

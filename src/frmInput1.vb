@@ -431,7 +431,7 @@ Public Class frmInput1
     ''' </summary>
     Private Sub CheckForSaveChanges()
         Dim tSuppress_Events As Boolean
-        Dim tIndex As Integer
+        Dim tSelected As Object
         Dim tMessage As String
         tSuppress_Events = SuppressEvents
         SuppressEvents = True
@@ -452,7 +452,7 @@ Public Class frmInput1
                 ' When called from a selection change, the list already shows the newly clicked
                 ' entry. CurrentValues still holds the edited entry's ID from its last change, so
                 ' the save goes to the edited entry.
-                tIndex = lstEntries.SelectedIndex
+                tSelected = lstEntries.SelectedItem
                 SaveCurrentValuesToGlobalObj()
                 ' A refused save goes back to the edited entry with the edits, to be corrected.
                 If ChangesToSave Then
@@ -460,10 +460,10 @@ Public Class frmInput1
                     SuppressEvents = tSuppress_Events
                     Exit Sub
                 End If
-                ' The save rebinds the list and selects the saved entry. This puts the selection
-                ' back on the user's position, clamped to the list size: index 5 in a list of 3
-                ' becomes 2, and -1 stays -1.
-                lstEntries.SelectedIndex = Math.Min(lstEntries.Items.Count, tIndex + 1) - 1
+                ' The save re-sorts and rebinds the list and selects the saved entry. This puts the
+                ' selection back on the entry the user chose, wherever it now stands; with none
+                ' chosen, nothing is selected.
+                lstEntries.SelectedIndex = If(tSelected Is Nothing, -1, lstEntries.Items.IndexOf(tSelected))
             End If
         End If
         UpdateFormControls()
@@ -725,10 +725,9 @@ Public Class frmInput1
     End Sub
     ''' <summary>
     ''' Category ticks are not kept in CurrentValues; ReturnCatLinkArray reads them at save time.
-    ''' With CheckOnClick each click is also a selection change, which marks the group as changed
-    ''' here.
+    ''' Each tick, by mouse or key, marks the group as changed here.
     ''' </summary>
-    Private Sub CatGroup_Controls_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNameCatGroup.TextChanged, txtAbbreviationCatGroup.TextChanged, lstCategories.SelectedIndexChanged
+    Private Sub CatGroup_Controls_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNameCatGroup.TextChanged, txtAbbreviationCatGroup.TextChanged, lstCategories.SelectedIndexChanged, lstCategories.ItemCheck
         If SuppressEvents = True Then Exit Sub
         Call Controls_Changed()
     End Sub

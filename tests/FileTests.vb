@@ -106,8 +106,15 @@ Public Class FileTests
     Public Sub TextAndDatesComeBackAsTheyWereSaved()
         UI.Run(Sub()
             Assert.Equal("", MainForm.NewMoneyFile(NewFileName()))
-            GlobalObj.Accounts.AddEditAccount(0, "Current ""A""", 0, 10.5D, "", AccountStatus.Open, 0, "CUR", 0, "", "")
-            GlobalObj.Accounts("1").Transactions.AddEditTransaction(New Transaction(1, 0, #3/25/2025#, -12.34D, "He said ""hi"", #1 'ok'", "DELETE * FROM", 0, 0, 0, 1))
+            ' Saved on a machine that writes 10,5.
+            Dim lCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            Try
+                GlobalObj.Accounts.AddEditAccount(0, "Current ""A""", 0, 10.5D, "", AccountStatus.Open, 0, "CUR", 0, "", "")
+                GlobalObj.Accounts("1").Transactions.AddEditTransaction(New Transaction(1, 0, #3/25/2025#, -12.34D, "He said ""hi"", #1 'ok'", "DELETE * FROM", 0, 0, 0, 1))
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = lCulture
+            End Try
 
             Assert.Equal("", MainForm.OpenMoneyFile(GlobalObj.MainApp.CurrentFileName, ""))
             Assert.Equal("Current ""A""", GlobalObj.Accounts("1").Title)

@@ -93,9 +93,11 @@ Public Class InputTests
             AddEntry(lPage, "Hobbies")
             Assert.Equal({"You can only create a category with a new name, a category called 'garden' already exists!"},
                          UI.Answer(Sub() AddEntry(lPage, "garden"), DialogResult.OK))
+            ' Renamed to sort before the entry clicked next, and saved at the prompt.
             SelectEntry(lPage, "Hobbies")
-            lPage.txtNameType1.Text = "Hobbies and Games"
-            lPage.btnSaveChangesType1.PerformClick()
+            lPage.txtNameType1.Text = "Games and Hobbies"
+            UI.Answer(Sub() SelectEntry(lPage, "Garden"), DialogResult.Yes)
+            Assert.Equal({"Garden", "Garden"}, {lPage.lstEntries.Text, lPage.txtNameType1.Text})
             Dim lTelephoneID As Integer = GlobalObj.Categories("Telephone", True).CategoryID
             Assert.Equal("Are you sure you want to delete category 'Telephone'?", DeleteEntry(lPage, "Telephone"))
 
@@ -107,7 +109,7 @@ Public Class InputTests
             Assert.Equal(24, GlobalObj.Categories.Count)
             Assert.Equal(GlobalObj.Categories("Garden", True).CategoryID, GlobalObj.Categories.getQuickCategoryID)
             Assert.Equal("Garden Centre Road", GlobalObj.Categories("Garden", True).Address1)
-            Assert.NotNull(GlobalObj.Categories("Hobbies and Games", True))
+            Assert.NotNull(GlobalObj.Categories("Games and Hobbies", True))
             Assert.Null(GlobalObj.Categories("Telephone", True))
         End Sub)
     End Sub
@@ -171,6 +173,12 @@ Public Class InputTests
                          UI.Answer(Sub() AddEntry(lPage, "Utilities"), DialogResult.OK))
             SelectEntry(lPage, "Car")
             lPage.txtNameCatGroup.Text = "Motoring"
+            Dim lTelephone As Integer = lPage.lstCategories.FindStringExact("Telephone")
+            lPage.lstCategories.SelectedIndex = lTelephone
+            lPage.btnSaveChangesCatGroup.PerformClick()
+            ' Ticking the category already selected.
+            lPage.lstCategories.SetItemChecked(lTelephone, True)
+            Assert.True(lPage.btnSaveChangesCatGroup.Enabled)
             lPage.btnSaveChangesCatGroup.PerformClick()
             Assert.Equal("Are you sure you want to delete group 'Spare'?", DeleteEntry(lPage, "Spare"))
 
@@ -180,7 +188,7 @@ Public Class InputTests
             Assert.Equal("UTL", lUtilities.Abbreviation)
             Assert.Equal(2, lUtilities.NumLinks)
             Assert.True(lUtilities.LinkExists(GlobalObj.Categories("Broadband", True).CategoryID))
-            Assert.Equal(4, Group("Motoring").NumLinks)
+            Assert.Equal(5, Group("Motoring").NumLinks)
         End Sub)
     End Sub
 
