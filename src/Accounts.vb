@@ -243,9 +243,9 @@ Imports System.Data.OleDb
 
     ''' <summary>
     ''' The name check ignores case. The account whose ID equals aAccountIDToIgnore is skipped, so
-    ''' an account being renamed does not clash with itself. The default skips ID 1.
+    ''' an account being renamed does not clash with itself. The default skips none.
     ''' </summary>
-    Public Function AccountNameAlreadyTaken(ByVal sName As String, Optional ByVal aAccountIDToIgnore As Integer = 1) As Boolean
+    Public Function AccountNameAlreadyTaken(ByVal sName As String, Optional ByVal aAccountIDToIgnore As Integer = -1) As Boolean
         For iLoop As Integer = 0 To List.Count - 1
             With CType(List.Item(iLoop), Account)
                 If .Title.ToUpper = sName.ToUpper And .AccountID <> aAccountIDToIgnore Then Return True
@@ -445,8 +445,12 @@ Imports System.Data.OleDb
         With lDbAccess
             lDbAccess(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
-            lRetVal = LoadDataFromDatabase(lDbAccess)
-            .CloseDBConnection()
+            ' Closed even when reading fails.
+            Try
+                lRetVal = LoadDataFromDatabase(lDbAccess)
+            Finally
+                .CloseDBConnection()
+            End Try
         End With
         Return lRetVal
     End Function

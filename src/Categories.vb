@@ -359,8 +359,12 @@ Public Class Categories
         With lAccesDatabase
             lAccesDatabase(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
-            lReturnValue = LoadDataFromDatabase(lAccesDatabase)
-            .CloseDBConnection()
+            ' Closed even when reading fails.
+            Try
+                lReturnValue = LoadDataFromDatabase(lAccesDatabase)
+            Finally
+                .CloseDBConnection()
+            End Try
         End With
         lAccesDatabase = Nothing
         Return lReturnValue

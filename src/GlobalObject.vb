@@ -30,7 +30,7 @@ Public Class GlobalObject
             .Add(New Note("picNote100", 10, True))
             .Add(New Note("picNote150", 10, True))
             .Add(New Note("picNote200", 10, True))
-            .Add(New Note("picNote3000", 10, False))
+            .Add(New Note("picNote300", 10, False))
             .Add(New Note("picNote400", 10, False))
             .Add(New Note("picNote500", 10, False))
         End With

@@ -40,7 +40,9 @@ Partial Public Class MyZedLineGraph
         zg.GraphPane.XAxis.Scale.Align = ZedGraph.AlignP.Center
         ' This AxisChange computes the automatic scale, so XAxis.Scale.Max below holds the computed
         ' value; it must stay before the next two lines.
-        zg.GraphPane.AxisChange(zg.CreateGraphics)
+        Using lGraphics As Graphics = zg.CreateGraphics
+            zg.GraphPane.AxisChange(lGraphics)
+        End Using
 
         ' Fixed limits: for example an automatic Max of 12 becomes 11.5. ClearAllValuesAndCurves
         ' turns automatic scaling back on for the next data set.

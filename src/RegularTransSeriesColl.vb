@@ -365,8 +365,12 @@ Imports System.Windows.Forms
         With aDbAccess
             aDbAccess(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
-            lDumped = DumpDataToDatabase(aDbAccess)
-            .CloseDBConnection()
+            ' Closed even when writing fails.
+            Try
+                lDumped = DumpDataToDatabase(aDbAccess)
+            Finally
+                .CloseDBConnection()
+            End Try
         End With
         Return lDumped
     End Function

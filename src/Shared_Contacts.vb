@@ -351,6 +351,7 @@ Public Class Banks
         If aBank.BankID <= 0 Then
             aBank.BankID = getAndsetNextIncrementValue()
         End If
+        mLastIncrementValue = Math.Max(mLastIncrementValue, aBank.BankID)
         List.Add(aBank)
 
         ' Every add rewrites the whole Banks table unless dumps are suspended.
@@ -375,8 +376,7 @@ Public Class Banks
         End If
         'Add the record
         Add(aBank)
-        ' A positive id that is not in the list is added with that id, and mLastIncrementValue is
-        ' not raised to match it.
+        ' A positive id that is not in the list is added with that id, and new ids follow it.
         Return aBank.BankID
     End Function
     ''' <summary>
@@ -681,8 +681,12 @@ Public Class Banks
         With dba
             dba(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
-            retval = LoadDataFromDatabase(dba)
-            .CloseDBConnection()
+            ' Closed even when reading fails.
+            Try
+                retval = LoadDataFromDatabase(dba)
+            Finally
+                .CloseDBConnection()
+            End Try
         End With
         Return retval
     End Function

@@ -38,9 +38,13 @@ Imports System.Data.OleDb
             objDatabaseAccess(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
             .QueryString = "SELECT * FROM [Currencies]"
-            DataSet = .GetDataSet()
-            LoadDetailsFromDatabase(DataSet)
-            .CloseDBConnection()
+            ' Closed even when reading fails.
+            Try
+                DataSet = .GetDataSet()
+                LoadDetailsFromDatabase(DataSet)
+            Finally
+                .CloseDBConnection()
+            End Try
         End With
     End Sub
 
@@ -87,6 +91,7 @@ Imports System.Data.OleDb
             Return False
         End If
 
+        Dim objDatabaseAccess As New clsAccessDatabase
         Try
 
             Dim FieldNames(3) As String
@@ -103,7 +108,6 @@ Imports System.Data.OleDb
             FieldNames(3) = "ExchangeRate"
             FieldValues(3) = Str(mExchangeRate)
 
-            Dim objDatabaseAccess As New clsAccessDatabase
             With objDatabaseAccess
                 objDatabaseAccess(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
                 .OpenDBConnection()
@@ -122,7 +126,8 @@ Imports System.Data.OleDb
 
         Catch
             ' Any failure in building, opening or executing returns False, and CurrencyID keeps
-            ' its old value.
+            ' its old value. The connection is closed.
+            objDatabaseAccess.CloseDBConnection()
             Return False
         End Try
 
@@ -178,9 +183,9 @@ Imports System.Data.OleDb
             ' Lengths of 1 to 20 are accepted.
             mErrorFound = True
             If Value.Length < TITLE_MIN Then
-                mErrorMessage = ""
+                mErrorMessage = "Title too short"
             ElseIf Value.Length > TITLE_MAX Then
-                mErrorMessage = ""
+                mErrorMessage = "Title too long"
             Else
                 mTitle = Value
                 mErrorFound = False

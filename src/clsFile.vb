@@ -149,6 +149,7 @@ Public Class clsFile
                 .CloseDBConnection()
             End With
         Catch Ex As Exception
+            objDatabaseAccess.CloseDBConnection()
             Return False
         End Try
 

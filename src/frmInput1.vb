@@ -290,7 +290,7 @@ Public Class frmInput1
                     Exit Sub
                 End If
             Case FormType.Accounts
-                If GlobalObj.Accounts.AccountNameAlreadyTaken(Me.txtNewName.Text, 1) = True Then
+                If GlobalObj.Accounts.AccountNameAlreadyTaken(Me.txtNewName.Text, -1) = True Then
                     MessageBox.Show("You can only create an account with a new name, an account called '" & Me.txtNewName.Text & "' already exists!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If

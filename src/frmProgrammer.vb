@@ -214,8 +214,8 @@ Public Class frmProgrammer
                         ' Int(4 * Rnd) gives 0 to 3, so one transaction in four has a blank cheque
                         ' number.
                         .ChequeNumber = IIf(CreateRandomInteger(0, 4) = 1, "", "123456")
-                        ' Ranges from 0 to iNumCategories - 1.
-                        .CategoryID = CreateRandomInteger(0, iNumCategories)
+                        ' Ranges from 1 to iNumCategories.
+                        .CategoryID = CreateRandomInteger(1, iNumCategories)
                         GlobalObj.Accounts(Format(.AccountID), False).AddEditTransaction(MyTransaction)
                     End With
                 Next
@@ -770,9 +770,9 @@ Public Class frmProgrammer
         Dim sTabLine As String = ""
 
         If NumTabs > 0 Then
-            ' The loop starts at 0, so NumTabs of 1 writes two tabs and 2 writes three. A value of
-            ' 0 writes none because of the If above.
-            For k = 0 To NumTabs
+            ' NumTabs of 1 writes one tab and 2 writes two. A value of 0 writes none because of the
+            ' If above.
+            For k = 1 To NumTabs
                 sTabLine = sTabLine & vbTab
             Next
         End If

@@ -839,7 +839,7 @@ Public Class frmTrans
         IsTransfer = chkTransfer.Checked
         IsNew = (mTransObj.TransactionID = 0)
         ' Only a new entry moves the default date used by the next New Entry.
-        If IsNew Then NextNewDate = mTransObj.EntryDate
+        If IsNew Then NextNewDate = DateValue(EntryDate.Value)
 
         'WE CHECK BOTH mTransObj.TransferAccountID AND mTransObj.TransferTransID; because in SaveCurrentTrans, we're allowed to wipe out transfer by clearing
         'the "Transfer" tickbox or to wipe it out by setting to a different transfer account OR different transaction to link to. (probably not able to do this
