@@ -19,7 +19,6 @@ Public Class QIF
     Private EntryType As Entry_Type
     Private AccountStructure As New Account_Structure
     Private TransStructure As New Trans_Structure
-    Private mCatArray As Array
     Private mAccountArray As Array
 
     ''' <summary>
@@ -237,7 +236,6 @@ Public Class QIF
         Dim sAbbreviation As String
         Dim linesArray As Array
         Dim trn As Transaction
-        Dim allTransactions As Transactions
         Dim oCategory As Category, ID As Integer
 
         'read lines of file
@@ -261,7 +259,6 @@ Public Class QIF
         'do the transactions now
         anAccount = New Account
         firstAccount = False
-        allTransactions = New Transactions
         ID = 0
         ' Between a "!" line and its "^", firstAccount is True, so L and T lines there describe
         ' the account rather than a transaction.
@@ -424,22 +421,8 @@ Public Class QIF
     End Function
 
     ''' <summary>
-    ''' mCatArray holds the ID in row 0 and the title in row 1, one column per category. Option
-    ''' Compare Text makes the title match case-insensitive. Returns 0 when the title is not found.
-    ''' </summary>
-    Private Function getCategoryIDFromArray(ByVal aCatTitle As String) As Integer
-        'Finds the category ID of a given category from the category array
-        For i As Integer = 0 To mCatArray.GetUpperBound(1)
-            If mCatArray(1, i) = aCatTitle Then
-                Return CType(mCatArray(0, i), Integer)
-            End If
-        Next
-        Return 0
-    End Function
-
-    ''' <summary>
-    ''' mAccountArray uses the same layout: ID in row 0 and title in row 1. Returns 0 when the title
-    ''' is not found.
+    ''' mAccountArray holds the ID in row 0 and the title in row 1, one column per account. Returns
+    ''' 0 when the title is not found.
     ''' </summary>
     Private Function getAccountIDFromArray(ByVal aAccountTitle As String) As Integer
         'Finds the account ID of a given account from the account array
