@@ -10,7 +10,7 @@ Public Class frmBalance
 
     Private Sub frmBalance_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With GlobalObj.MainApp
-            Me.BackColor = .SchemeColor(.CurrentColorScheme, 21)
+            Me.BackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
         End With
         MainForm.lblCurrentPage.Text = "Future Balance"
         StartDate = Now()
@@ -95,18 +95,18 @@ Public Class frmBalance
             .MyIsShowPointValues = True
 
             .MyBackgroundFill( _
-                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 1), _
-                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 2), _
+                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.ContainerBack), _
+                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.ContainerFade), _
                 90)
 
             .MyMainGraphFill( _
-                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 1), _
-                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 2), _
+                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.ContainerBack), _
+                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.ContainerFade), _
                 90)
 
             .MyCurrentLineFill( _
-                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 26), _
-                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 26), _
+                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.Graph), _
+                GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.Graph), _
                 90)
 
             Dim I As Integer

@@ -9,10 +9,10 @@ Public Class frmCalendar
 
     Private Sub frmCalendar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With GlobalObj.MainApp
-            Me.BackColor = .SchemeColor(.CurrentColorScheme, 21)
-            CalendarMonth1.BackColour = .SchemeColor(.CurrentColorScheme, 2)
-            CalendarMonth1.DayTitleBackColour = .SchemeColor(.CurrentColorScheme, 1)
-            CalendarMonth1.NonCurrentBackColour = .SchemeColor(.CurrentColorScheme, 14)
+            Me.BackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
+            CalendarMonth1.BackColour = .SchemeColor(.CurrentColorScheme, MoneyColor.ContainerFade)
+            CalendarMonth1.DayTitleBackColour = .SchemeColor(.CurrentColorScheme, MoneyColor.ContainerBack)
+            CalendarMonth1.NonCurrentBackColour = .SchemeColor(.CurrentColorScheme, MoneyColor.HeaderButton)
             CalendarMonth1.TodayBackColour = System.Drawing.Color.White
         End With
 

@@ -172,11 +172,11 @@ Public Class frmInput1
         ChangesToSave = False
 
         With GlobalObj.MainApp
-            Me.BackColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), 21)
+            Me.BackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
             Call ColourPanel(Me.NicePanelEntries)
             Call ColourPanel(Me.CurrentNicePanelEdit)
-            Me.ContactNumbers3.BackColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), 2)
-            Me.ContactNumbers3.PanelNumbers.BackColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), 2)
+            Me.ContactNumbers3.BackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.ContainerFade)
+            Me.ContactNumbers3.PanelNumbers.BackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.ContainerFade)
         End With
 
         Call ResetForm()

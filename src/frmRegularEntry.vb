@@ -114,7 +114,7 @@ Partial Public Class frmRegularEntry
         txtComment.MaxLength = tmpTransSeries.MaximumCommentSize
         btnAmountType.ImageIndex = CInt(AmountImage.Withdrawal)
         With GlobalObj.MainApp
-            Me.BackColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), MoneyColor.MainBackground)
+            Me.BackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
         End With
 
         ColourPanel(panelSeries)

@@ -31,9 +31,9 @@ Public Class frmRegularTrans
 
         'Set fonts and colours here
         With GlobalObj.MainApp
-            Me.BackColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), SCROLLWIDTH)
+            Me.BackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
             ColourPanel(Me.NicePanel1)
-            Me.NicePanel1.Style.ContainerStyle.BaseColor = .SchemeColor(CType(.CurrentColorScheme, ColourScheme), 1)
+            Me.NicePanel1.Style.ContainerStyle.BaseColor = .SchemeColor(.CurrentColorScheme, MoneyColor.ContainerBack)
         End With
         MainForm.lblCurrentPage.Text = "Scheduled Transactions"
 
@@ -302,14 +302,14 @@ Public Class frmRegularTrans
         CGrid.AddColumn(ts, dg)
 
         With ts
-            .AlternatingBackColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 22)
-            .BackColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 23)
-            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 1)
-            .SelectionBackColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 24)
-            .SelectionForeColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 25)
+            .AlternatingBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.Grid1)
+            .BackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.Grid2)
+            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.ContainerBack)
+            .SelectionBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.GridSelectedBack)
+            .SelectionForeColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.GridSelectedFore)
             .RowHeadersVisible = False
             .AllowSorting = False
-            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(CType(GlobalObj.MainApp.CurrentColorScheme, ColourScheme), 9)
+            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.HeaderFade)
             .HeaderForeColor = Color.White
         End With
 

@@ -91,39 +91,39 @@ Public Class frmReports
 
         'Setup colours for the panels
         Dim appColours As MainApp = GlobalObj.MainApp
-        Me.BackColor = appColours(appColours.CurrentColorScheme, 21)
+        Me.BackColor = appColours(appColours.CurrentColorScheme, MoneyColor.MainBackground)
         ColourPanel(NicePanel1)
 
         'Colour the pie charts panel
         ColourPanel(NicePanelPieCharts)
 
-        NicePanelPieCharts.Style.ContainerStyle.BaseColor = appColours(appColours.CurrentColorScheme, 0)
-        NicePanelPieCharts.Style.ContainerStyle.FadeColor = appColours(appColours.CurrentColorScheme, 1)
+        NicePanelPieCharts.Style.ContainerStyle.BaseColor = appColours(appColours.CurrentColorScheme, MoneyColor.Transparent)
+        NicePanelPieCharts.Style.ContainerStyle.FadeColor = appColours(appColours.CurrentColorScheme, MoneyColor.ContainerBack)
         NicePanelPieCharts.Style.ContainerStyle.ForeColor = System.Drawing.Color.Black
 
         ' Update the panel header style.
         ColourPanel(NicePanelPieChartsTitle)
 
-        NicePanelPieChartsTitle.Style.HeaderStyle.BackColor = appColours(appColours.CurrentColorScheme, 1)
-        NicePanelPieChartsTitle.Style.HeaderStyle.FadeColor = appColours(appColours.CurrentColorScheme, 1)
-        NicePanelPieChartsTitle.Style.ContainerStyle.FadeColor = appColours(appColours.CurrentColorScheme, 1)
+        NicePanelPieChartsTitle.Style.HeaderStyle.BackColor = appColours(appColours.CurrentColorScheme, MoneyColor.ContainerBack)
+        NicePanelPieChartsTitle.Style.HeaderStyle.FadeColor = appColours(appColours.CurrentColorScheme, MoneyColor.ContainerBack)
+        NicePanelPieChartsTitle.Style.ContainerStyle.FadeColor = appColours(appColours.CurrentColorScheme, MoneyColor.ContainerBack)
         NicePanelPieChartsTitle.Style.HeaderStyle.ForeColor = Color.Black
 
 
         'Colour the printer panel
         ColourPanel(NicePanelPrinter)
 
-        NicePanelPrinter.Style.ContainerStyle.BaseColor = appColours(appColours.CurrentColorScheme, 0)
-        NicePanelPrinter.Style.ContainerStyle.FadeColor = appColours(appColours.CurrentColorScheme, 1)
+        NicePanelPrinter.Style.ContainerStyle.BaseColor = appColours(appColours.CurrentColorScheme, MoneyColor.Transparent)
+        NicePanelPrinter.Style.ContainerStyle.FadeColor = appColours(appColours.CurrentColorScheme, MoneyColor.ContainerBack)
         NicePanelPrinter.Style.ContainerStyle.ForeColor = System.Drawing.Color.Black
 
 
         ' Update the panel header style.
         ColourPanel(NicePanelPrinterTitle)
 
-        NicePanelPrinterTitle.Style.HeaderStyle.BackColor = appColours(appColours.CurrentColorScheme, 1)
-        NicePanelPrinterTitle.Style.HeaderStyle.FadeColor = appColours(appColours.CurrentColorScheme, 1)
-        NicePanelPrinterTitle.Style.ContainerStyle.FadeColor = appColours(appColours.CurrentColorScheme, 1)
+        NicePanelPrinterTitle.Style.HeaderStyle.BackColor = appColours(appColours.CurrentColorScheme, MoneyColor.ContainerBack)
+        NicePanelPrinterTitle.Style.HeaderStyle.FadeColor = appColours(appColours.CurrentColorScheme, MoneyColor.ContainerBack)
+        NicePanelPrinterTitle.Style.ContainerStyle.FadeColor = appColours(appColours.CurrentColorScheme, MoneyColor.ContainerBack)
         NicePanelPrinterTitle.Style.HeaderStyle.ForeColor = Color.Black
         appColours = Nothing
 
@@ -285,8 +285,8 @@ Public Class frmReports
             .MyIsShowPointValues = True
 
             .MyBackgroundFill( _
-                GlobalObj.MainApp(GlobalObj.MainApp.CurrentColorScheme, 1), _
-                GlobalObj.MainApp(GlobalObj.MainApp.CurrentColorScheme, 2), _
+                GlobalObj.MainApp(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.ContainerBack), _
+                GlobalObj.MainApp(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.ContainerFade), _
                 90)
 
             ' Old slices are removed first so each draw shows only the current selection.

@@ -289,11 +289,11 @@ Public Class frmTrans
         ' The info button only shows in programmer mode.
         btnTransInfoProgrammer.Visible = GlobalObj.MainApp.ProgrammerMode
         With GlobalObj.MainApp
-            Me.BackColor = .SchemeColor(.CurrentColorScheme, 21)
+            Me.BackColor = .SchemeColor(.CurrentColorScheme, MoneyColor.MainBackground)
             Call ColourPanel(panelList)
-            panelList.Style.ContainerStyle.BaseColor = .SchemeColor(.CurrentColorScheme, 0)
+            panelList.Style.ContainerStyle.BaseColor = .SchemeColor(.CurrentColorScheme, MoneyColor.Transparent)
             Call ColourPanel(panelOptions)
-            panelOptions.Style.ContainerStyle.BaseColor = .SchemeColor(.CurrentColorScheme, 0)
+            panelOptions.Style.ContainerStyle.BaseColor = .SchemeColor(.CurrentColorScheme, MoneyColor.Transparent)
         End With
         ' An account asked for by New is kept.
         If mDisplayTransOnly = False And UseRegistryDefaultAccount Then
@@ -647,14 +647,14 @@ Public Class frmTrans
         Call CGrid.AddColumn(aTableStyle, aGridColumnStyle)
 
         With aTableStyle
-            .AlternatingBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 22)
-            .BackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 23)
-            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 1)
-            .SelectionBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 24)
-            .SelectionForeColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 25)
+            .AlternatingBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.Grid1)
+            .BackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.Grid2)
+            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.ContainerBack)
+            .SelectionBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.GridSelectedBack)
+            .SelectionForeColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.GridSelectedFore)
             .RowHeadersVisible = False
             .AllowSorting = False
-            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, 9)
+            .HeaderBackColor = GlobalObj.MainApp.SchemeColor(GlobalObj.MainApp.CurrentColorScheme, MoneyColor.HeaderFade)
             .HeaderForeColor = Color.White
         End With
         Call CGrid.SetGridStyle(DataGrid1, aDataTable, aTableStyle)

@@ -523,32 +523,30 @@ Module modMain
 		Dim cs = GlobalObj.MainApp.CurrentColorScheme
 		With panel.Style
 			With .ContainerStyle
-				' Colour slots 1 to 20 of the current scheme map in this fixed order onto
-				' container, header and footer colours.
-				.BackColor = GlobalObj.MainApp(cs, 1)
-				.FadeColor = GlobalObj.MainApp(cs, 2)
-				.BorderColor = GlobalObj.MainApp(cs, 3)
-				.BaseColor = GlobalObj.MainApp(cs, 4)
-				.ForeColor = GlobalObj.MainApp(cs, 5)
-				.FlashItemBackColor = GlobalObj.MainApp(cs, 6)
-				.FocusItemBackColor = GlobalObj.MainApp(cs, 7)
+				.BackColor = GlobalObj.MainApp(cs, MoneyColor.ContainerBack)
+				.FadeColor = GlobalObj.MainApp(cs, MoneyColor.ContainerFade)
+				.BorderColor = GlobalObj.MainApp(cs, MoneyColor.ContainerBorder)
+				.BaseColor = GlobalObj.MainApp(cs, MoneyColor.ContainerBase)
+				.ForeColor = GlobalObj.MainApp(cs, MoneyColor.ContainerFore)
+				.FlashItemBackColor = GlobalObj.MainApp(cs, MoneyColor.ContainerFlash)
+				.FocusItemBackColor = GlobalObj.MainApp(cs, MoneyColor.ContainerFocus)
 			End With
 			With .HeaderStyle
-				.BackColor = GlobalObj.MainApp(cs, 8)
-				.FadeColor = GlobalObj.MainApp(cs, 9)
-				.ForeColor = GlobalObj.MainApp(cs, 10)
-				.FlashBackColor = GlobalObj.MainApp(cs, 11)
-				.FlashFadeColor = GlobalObj.MainApp(cs, 12)
-				.FlashForeColor = GlobalObj.MainApp(cs, 13)
-				.ButtonColor = GlobalObj.MainApp(cs, 14)
+				.BackColor = GlobalObj.MainApp(cs, MoneyColor.HeaderBack)
+				.FadeColor = GlobalObj.MainApp(cs, MoneyColor.HeaderFade)
+				.ForeColor = GlobalObj.MainApp(cs, MoneyColor.HeaderFore)
+				.FlashBackColor = GlobalObj.MainApp(cs, MoneyColor.HeaderFlashBack)
+				.FlashFadeColor = GlobalObj.MainApp(cs, MoneyColor.HeaderFlashFade)
+				.FlashForeColor = GlobalObj.MainApp(cs, MoneyColor.HeaderFlashFore)
+				.ButtonColor = GlobalObj.MainApp(cs, MoneyColor.HeaderButton)
 			End With
 			With .FooterStyle
-				.BackColor = GlobalObj.MainApp(cs, 15)
-				.FadeColor = GlobalObj.MainApp(cs, 16)
-				.ForeColor = GlobalObj.MainApp(cs, 17)
-				.FlashBackColor = GlobalObj.MainApp(cs, 18)
-				.FlashFadeColor = GlobalObj.MainApp(cs, 19)
-				.FlashForeColor = GlobalObj.MainApp(cs, 20)
+				.BackColor = GlobalObj.MainApp(cs, MoneyColor.FooterBack)
+				.FadeColor = GlobalObj.MainApp(cs, MoneyColor.FooterFade)
+				.ForeColor = GlobalObj.MainApp(cs, MoneyColor.FooterFore)
+				.FlashBackColor = GlobalObj.MainApp(cs, MoneyColor.FooterFlashBack)
+				.FlashFadeColor = GlobalObj.MainApp(cs, MoneyColor.FooterFlashFade)
+				.FlashForeColor = GlobalObj.MainApp(cs, MoneyColor.FooterFlashFore)
 			End With
 		End With
 	End Sub
