@@ -195,7 +195,7 @@ Public Class QIF
             ElseIf CurrentLine.LineType = LineType.Number Then
                 TransStructure.Number = CStr(CurrentLine.LineValue)
             ElseIf CurrentLine.LineType = LineType.TransStatus Then
-                TransStructure.TransStatus = 1
+                TransStructure.TransStatus = TransactionStatuses.Reconciled
             ElseIf CurrentLine.LineType = LineType.Category Then
                 ' In payee mode, L lines are ignored and P lines pick the category instead,
                 ' matching what ReadAndSaveCategories created.
@@ -299,7 +299,7 @@ Public Class QIF
                 ElseIf CurrentLine.LineType = LineType.Number Then
                     TransStructure.Number = CStr(CurrentLine.LineValue)
                 ElseIf CurrentLine.LineType = LineType.TransStatus Then
-                    TransStructure.TransStatus = 1
+                    TransStructure.TransStatus = TransactionStatuses.Reconciled
                 ElseIf CurrentLine.LineType = LineType.Category Then
                     If mUseQIFpayeeForCategory = True Then
                         Continue For

@@ -255,7 +255,7 @@ Imports System.Windows.Forms
 
         lCount = 0
         For i = 0 To List.Count - 1
-            If CType(List(i), RegularTransSeries).FrequencyID = 2 Then lCount = lCount + 1
+            If CType(List(i), RegularTransSeries).FrequencyID = Freq.Daily Then lCount = lCount + 1
         Next
         Return lCount
     End Function

@@ -15,9 +15,9 @@ Public Class frmBalance
         MainForm.lblCurrentPage.Text = "Future Balance"
         StartDate = Now()
         EndDate = DateAdd(DateInterval.Month, 3, StartDate)
-        ' This raises comTime_SelectedIndexChanged, but index 4 gives the same three-month EndDate
-        ' just set, so no redraw happens before the account combo exists.
-        comTime.SelectedIndex = 4
+        ' This raises comTime_SelectedIndexChanged, but three months gives the same EndDate just
+        ' set, so no redraw happens before the account combo exists.
+        comTime.SelectedIndex = ePeriodType.ThreeMonths
         SetUpAccountCombo()
     End Sub
 
@@ -131,21 +131,21 @@ Public Class frmBalance
         Dim OldStartDate As Date = StartDate
         Dim OldEndDate As Date = EndDate
         Select Case comTime.SelectedIndex
-            Case 0
+            Case ePeriodType.OneWeek
                 ' Presets count from the current StartDate, which after a custom range may not be
                 ' today. Month steps clamp to month end, e.g. 31 Jan + 1 month gives 28 or 29 Feb.
                 EndDate = DateAdd(DateInterval.Day, 7, StartDate)
-            Case 1
+            Case ePeriodType.TwoWeeks
                 EndDate = DateAdd(DateInterval.Day, 14, StartDate)
-            Case 2
+            Case ePeriodType.OneMonth
                 EndDate = DateAdd(DateInterval.Month, 1, StartDate)
-            Case 3
+            Case ePeriodType.TwoMonths
                 EndDate = DateAdd(DateInterval.Month, 2, StartDate)
-            Case 4
+            Case ePeriodType.ThreeMonths
                 EndDate = DateAdd(DateInterval.Month, 3, StartDate)
-            Case 5
+            Case ePeriodType.SixMonths
                 EndDate = DateAdd(DateInterval.Month, 6, StartDate)
-            Case 6
+            Case ePeriodType.OneYear
                 EndDate = DateAdd(DateInterval.Year, 1, StartDate)
             Case 7
                 Dim frmDR As New frmDateRange
@@ -179,13 +179,13 @@ Public Class frmBalance
         If StartDate.Date <> Now.Date Then
             comTime.SelectedIndex = 7
         Else
-            If DateAdd(DateInterval.Day, 7, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = 0
-            If DateAdd(DateInterval.Day, 14, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = 1
-            If DateAdd(DateInterval.Month, 1, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = 2
-            If DateAdd(DateInterval.Month, 2, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = 3
-            If DateAdd(DateInterval.Month, 3, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = 4
-            If DateAdd(DateInterval.Month, 6, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = 5
-            If DateAdd(DateInterval.Year, 1, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = 6
+            If DateAdd(DateInterval.Day, 7, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = ePeriodType.OneWeek
+            If DateAdd(DateInterval.Day, 14, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = ePeriodType.TwoWeeks
+            If DateAdd(DateInterval.Month, 1, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = ePeriodType.OneMonth
+            If DateAdd(DateInterval.Month, 2, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = ePeriodType.TwoMonths
+            If DateAdd(DateInterval.Month, 3, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = ePeriodType.ThreeMonths
+            If DateAdd(DateInterval.Month, 6, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = ePeriodType.SixMonths
+            If DateAdd(DateInterval.Year, 1, StartDate).Date = EndDate.Date Then comTime.SelectedIndex = ePeriodType.OneYear
         End If
         AllowComboAutoChange = True
     End Sub

@@ -47,8 +47,8 @@ Public Class frmDateRange
         DateTimePickerFrom.Value = mFromDate
         DateTimePickerTo.Value = mToDate
         InitialPositionOfControls()
-        ' Index 5 is 6 months, which stays selected when no exact period length matches below.
-        comPeriod.SelectedIndex = 5
+        ' Six months stays selected when no exact period length matches below.
+        comPeriod.SelectedIndex = ePeriodType.SixMonths
 
         If mAllowDateRangeType = eAllowDateRangeType.All Then
             ReDim mComboDateRangeType(4)
@@ -123,37 +123,37 @@ Public Class frmDateRange
                     ' and month spans never coincide. A past range of exactly that length still
                     ' opens as Last, and OK then moves it to end today.
                     If DateAdd(DateInterval.Day, 7, mFromDate) = mToDate Then
-                        comPeriod.SelectedIndex = 0
+                        comPeriod.SelectedIndex = ePeriodType.OneWeek
                         lastinitialized = True
                     End If
 
                     If DateAdd(DateInterval.Day, 2 * 7, mFromDate) = mToDate Then
-                        comPeriod.SelectedIndex = 1
+                        comPeriod.SelectedIndex = ePeriodType.TwoWeeks
                         lastinitialized = True
                     End If
 
                     If DateAdd(DateInterval.Month, 1, mFromDate) = mToDate Then
-                        comPeriod.SelectedIndex = 2
+                        comPeriod.SelectedIndex = ePeriodType.OneMonth
                         lastinitialized = True
                     End If
 
                     If DateAdd(DateInterval.Month, 2, mFromDate) = mToDate Then
-                        comPeriod.SelectedIndex = 3
+                        comPeriod.SelectedIndex = ePeriodType.TwoMonths
                         lastinitialized = True
                     End If
 
                     If DateAdd(DateInterval.Month, 3, mFromDate) = mToDate Then
-                        comPeriod.SelectedIndex = 4
+                        comPeriod.SelectedIndex = ePeriodType.ThreeMonths
                         lastinitialized = True
                     End If
 
                     If DateAdd(DateInterval.Month, 6, mFromDate) = mToDate Then
-                        comPeriod.SelectedIndex = 5
+                        comPeriod.SelectedIndex = ePeriodType.SixMonths
                         lastinitialized = True
                     End If
 
                     If DateAdd(DateInterval.Year, 1, mFromDate) = mToDate Then
-                        comPeriod.SelectedIndex = 6
+                        comPeriod.SelectedIndex = ePeriodType.OneYear
                         lastinitialized = True
                     End If
 
@@ -256,25 +256,25 @@ Public Class frmDateRange
                     ' today.
                     Case LastText
                         Select Case comPeriod.SelectedIndex
-                            Case 0
+                            Case ePeriodType.OneWeek
                                 FromDate = DateAdd(DateInterval.Day, -1 * 7, Now).Date
                                 ToDate = Now.Date
-                            Case 1
+                            Case ePeriodType.TwoWeeks
                                 FromDate = DateAdd(DateInterval.Day, -2 * 7, Now).Date
                                 ToDate = Now.Date
-                            Case 2
+                            Case ePeriodType.OneMonth
                                 FromDate = DateAdd(DateInterval.Month, -1, Now).Date
                                 ToDate = Now.Date
-                            Case 3
+                            Case ePeriodType.TwoMonths
                                 FromDate = DateAdd(DateInterval.Month, -2, Now).Date
                                 ToDate = Now.Date
-                            Case 4
+                            Case ePeriodType.ThreeMonths
                                 FromDate = DateAdd(DateInterval.Month, -3, Now).Date
                                 ToDate = Now.Date
-                            Case 5
+                            Case ePeriodType.SixMonths
                                 FromDate = DateAdd(DateInterval.Month, -6, Now).Date
                                 ToDate = Now.Date
-                            Case 6
+                            Case ePeriodType.OneYear
                                 FromDate = DateAdd(DateInterval.Year, -1, Now).Date
                                 ToDate = Now.Date
                         End Select

@@ -324,9 +324,9 @@ Public Class frmProgrammer
 
                     GlobalObj.RegularTransSeries.AddEditTransSeries(MyRegularTransSeries)
 
-                    ' A series with FrequencyID 1 gets no exception, even when ExceptionRequired
+                    ' A Freq.OneOff series gets no exception, even when ExceptionRequired
                     ' prepared one.
-                    If ExceptionRequired And .FrequencyID > 1 Then
+                    If ExceptionRequired And .FrequencyID > Freq.OneOff Then
                         MySchedInd.RegularTransSeriesID = .RegularTransSeriesID
                         ' This must follow AddEditTransSeries. The exception takes
                         ' .RegularTransSeriesID from the series after it has been added (it was

@@ -370,7 +370,7 @@ Partial Public Class frmRegularEntry
             RepeatVars.SetRadioButtonsAndValues()
             ' Inverse of the AutoEntryDays mapping in UpdateTransSeriesObject: -1 maps to index 0.
             comEntry.SelectedIndex = .AutoEntryDays + 1
-            panelRepeat.Enabled = (.FrequencyID > 1)
+            panelRepeat.Enabled = (.FrequencyID > Freq.OneOff)
         End With
         ' An account ID not in the list gives index -1, so the first account is used instead.
         If comAccount.SelectedIndex < 0 Then comAccount.SelectedIndex = 0
@@ -407,7 +407,7 @@ Partial Public Class frmRegularEntry
         If SaveSeriesData Then TransSeries.RegularTransSeriesID = GlobalObj.RegularTransSeries.AddEditTransSeries(TransSeries)
         DetailsChanged = True
         UpdateTabExceptionTabText()
-        If (SaveSeriesData And TransSeries.FrequencyID > 1) Then FillFutureDatesCombo()
+        If (SaveSeriesData And TransSeries.FrequencyID > Freq.OneOff) Then FillFutureDatesCombo()
         Me.Cursor = Cursors.Default
     End Sub
     Private Function OKToSave() As Boolean
@@ -506,7 +506,7 @@ Partial Public Class frmRegularEntry
     End Sub
     Private Sub ChangeFromSeriesToException()
         'check for one-off payment
-        If CType(comFrequency.SelectedValue, Object) = 1 Then
+        If comFrequency.SelectedValue = Freq.OneOff Then
             MessageBox.Show("Sorry, you can't create an exception for a one-off payment.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         Else

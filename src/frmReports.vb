@@ -85,7 +85,7 @@ Public Class frmReports
             .Parent = panelMain
             ' This places the printer title 8 pixels right of the pie chart title: 0 + 132 + 8 =
             ' 140.
-            .Left = NicePanelPieChartsTitle.Left + NicePanelPieChartsTitle.Width + 8
+            .Left = NicePanelPieChartsTitle.Left + NicePanelPieChartsTitle.Width + SpaceBetweenPanels
             .Top = 0
         End With
 
