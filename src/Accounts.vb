@@ -629,8 +629,8 @@ Public Class CategoryListItem
     Public Overloads Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
         If obj Is Nothing Then Return 1
 
-        Dim otherTemperature As CategoryListItem = CType(obj, CategoryListItem)
-        Return Me.EntryDate.CompareTo(otherTemperature.EntryDate)
+        Dim other As CategoryListItem = CType(obj, CategoryListItem)
+        Return Me.EntryDate.CompareTo(other.EntryDate)
     End Function
 End Class
 

@@ -48,8 +48,8 @@ Public Class CatGroups
 
     'This is an overload to the AddEditCatGroup function; it will call one function rather than call 2.
     Public Function AddEditCatGroup(ByVal aCatGroupID As Integer, ByVal aTitle As String, ByVal aAbbreviation As String, ByVal aCatLinks As Array) As Integer
-        Dim aAcct As New CatGroup(aCatGroupID, aTitle, aAbbreviation, aCatLinks)
-        Return AddEditCatGroup(aAcct)
+        Dim aCatGroup As New CatGroup(aCatGroupID, aTitle, aAbbreviation, aCatLinks)
+        Return AddEditCatGroup(aCatGroup)
     End Function
 
     'Removes the item at the provided index

@@ -180,8 +180,8 @@ Public Class DatabaseCreate
             If aOldPassword = "" Then aOldPassword = "NULL"
             ' Statement order is new password first, then old. For example, changing from none to
             ' abc gives ALTER DATABASE PASSWORD abc NULL.
-            Dim sSQI As Object = "ALTER DATABASE PASSWORD " & aNewPassword & " " & aOldPassword
-            objADODBConnection.Execute(CStr(sSQI))
+            Dim sSQL As String = "ALTER DATABASE PASSWORD " & aNewPassword & " " & aOldPassword
+            objADODBConnection.Execute(sSQL)
 
             objADODBConnection.Close()
             objADODBConnection = Nothing

@@ -347,11 +347,11 @@ Public Class QIF
             Return True
         End If
         Dim aTempArray() As String
-        Dim TempCategory As Category, j As Integer, TempCatName As Integer, intLineType As Byte
+        Dim TempCategory As Category, j As Integer, TempCatLen As Integer, intLineType As Byte
         Dim iArrayCount As Integer = 0
         TempCategory = New Category
         ' With a maximum of 30, a 40-character name keeps only its first 30 characters.
-        TempCatName = TempCategory.MaximumTitleSize
+        TempCatLen = TempCategory.MaximumTitleSize
         If mUseQIFpayeeForCategory = False Then
             intLineType = CType(LineType.Category, Byte)
         Else
@@ -365,9 +365,9 @@ Public Class QIF
             If CByte(CurrentLine.LineType) = intLineType Then
                 ReDim Preserve aTempArray(iArrayCount)
                 aTempArray(iArrayCount) = CType(CurrentLine.LineValue, String)
-                If aTempArray(iArrayCount).Length > TempCatName Then
+                If aTempArray(iArrayCount).Length > TempCatLen Then
                     'shave down if it exceeds the maximum size
-                    aTempArray(iArrayCount) = aTempArray(iArrayCount).Substring(0, TempCatName)
+                    aTempArray(iArrayCount) = aTempArray(iArrayCount).Substring(0, TempCatLen)
                 End If
                 iArrayCount = iArrayCount + 1
             End If

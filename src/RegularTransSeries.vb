@@ -284,16 +284,15 @@
 	' Methods
 	Public Sub AddEditException( _
 			ByVal aRegularTrandIndID As Integer, _
-			ByVal mRegularTransSeriesID As Integer, _
+			ByVal aRegularTransSeriesID As Integer, _
 			ByVal aAccountID As Integer, _
 			ByVal aCategoryID As Integer, _
 			ByVal aNewDate As Date, _
 			ByVal aReplacedDate As Date, _
 			ByVal aComment As String, _
 			ByVal aAmount As Decimal)
-		' mRegularTransSeriesID here is the parameter, which hides the field of the same name. The
-		' new exception gets the caller's series ID.
-		Dim oRegularTransInd As New RegularTransInd(aRegularTrandIndID, mRegularTransSeriesID, aAccountID, aCategoryID, aNewDate, aReplacedDate, aComment, aAmount)
+		' The new exception gets the caller's series ID.
+		Dim oRegularTransInd As New RegularTransInd(aRegularTrandIndID, aRegularTransSeriesID, aAccountID, aCategoryID, aNewDate, aReplacedDate, aComment, aAmount)
 		Call AddEditException(oRegularTransInd)
 	End Sub
 	Public Sub AddEditException(ByVal aException As RegularTransInd)
@@ -465,13 +464,13 @@
 	Public Function FutureDatesArray(ByVal IgnoreExceptions As Boolean, Optional ByVal MaxNumDates As Integer = 40) As Array
 		' Returns an array of future datesth. All Date values are string values and have NO LEEADING ZEROS.
 		Dim iCount As Integer = 0
-		Dim TransOK As Boolean = False
+		Dim bFinished As Boolean = False
 		Dim iFutureDates() As String
 
 		' Add the dates into the array if necessary
-		While (Not TransOK) And (iCount <= MaxNumDates)
+		While (Not bFinished) And (iCount <= MaxNumDates)
 			If Not CalculateFutureTransVars(IgnoreExceptions, (iCount + 1)) Then
-				TransOK = True
+				bFinished = True
 			Else
 				ReDim Preserve iFutureDates(iCount)
 				iFutureDates(iCount) = mFutureTransDate.ToShortDateString
@@ -489,7 +488,7 @@
 		' Returns an array of future datesth up to a given date. All Date values are string values and have NO LEEADING ZEROS.
 
 		Dim iCount As Integer = 0
-		Dim TransOK As Boolean = False
+		Dim bFinished As Boolean = False
 		Dim iFutureDates() As String
 		Dim dCalcDate As Date
 
@@ -497,15 +496,15 @@
 
 
 		' Add the dates into the array if necessary
-		While (Not TransOK) And (dCalcDate <= aDate)
+		While (Not bFinished) And (dCalcDate <= aDate)
 			If Not CalculateFutureTransVars(IgnoreExceptions, (iCount + 1)) Then
-				TransOK = True
+				bFinished = True
 			ElseIf mFutureTransDate.Date <= aDate.Date Then
 				ReDim Preserve iFutureDates(iCount)
 				iFutureDates(iCount) = mFutureTransDate.ToShortDateString
 				iCount = iCount + 1
 			Else
-				TransOK = True
+				bFinished = True
 			End If
 		End While
 

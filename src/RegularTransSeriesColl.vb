@@ -477,18 +477,18 @@ Imports System.Windows.Forms
     ''' loading.
     ''' </summary>
     Function LoadDataFromDatabase(ByVal CurrentDb As String) As Boolean
-        Dim lClosedConn As Boolean
+        Dim lLoaded As Boolean
         Dim aDbAccess As clsAccessDatabase
 
-        lClosedConn = True
+        lLoaded = True
         aDbAccess = New clsAccessDatabase
         With aDbAccess
             aDbAccess(GlobalObj.MainApp.CurrentFilePassword) = CurrentDb
             .OpenDBConnection()
-            lClosedConn = LoadDataFromDatabase(aDbAccess)
+            lLoaded = LoadDataFromDatabase(aDbAccess)
             .CloseDBConnection()
         End With
-        Return lClosedConn
+        Return lLoaded
     End Function
     Function LoadDataFromDatabase(ByVal aDbAccess As clsAccessDatabase) As Boolean
         Dim dsTrans As DataSet

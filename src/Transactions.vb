@@ -112,8 +112,8 @@ Public Class Transactions
             MsgBox("Can't add this item")
         Else
             Dim aTrans As Transaction
-            Dim sAcctID As Integer
-            Dim sTransID As Integer
+            Dim iAcctID As Integer
+            Dim iTransID As Integer
 
             aTrans = List.Item(index)
 
@@ -124,15 +124,15 @@ Public Class Transactions
                 ' checks them finds no transfer to follow back. If the partner account or entry
                 ' cannot be found, the error is ignored and only this entry is removed.
                 Try
-                    sAcctID = GlobalObj.Accounts.Item(Format(aTrans.TransferAccountID)).Transactions.Item(Format(aTrans.TransferTransID)).AccountID
-                    sTransID = GlobalObj.Accounts.Item(Format(aTrans.TransferAccountID)).Transactions.Item(Format(aTrans.TransferTransID)).TransactionID
+                    iAcctID = GlobalObj.Accounts.Item(Format(aTrans.TransferAccountID)).Transactions.Item(Format(aTrans.TransferTransID)).AccountID
+                    iTransID = GlobalObj.Accounts.Item(Format(aTrans.TransferAccountID)).Transactions.Item(Format(aTrans.TransferTransID)).TransactionID
                     GlobalObj.Accounts.Item(Format(aTrans.TransferAccountID)).Transactions.Item(Format(aTrans.TransferTransID)).TransferAccountID = 0
                     GlobalObj.Accounts.Item(Format(aTrans.TransferAccountID)).Transactions.Item(Format(aTrans.TransferTransID)).TransferTransID = 0
                     aTrans.TransferAccountID = 0
                     aTrans.TransferTransID = 0
-                    GlobalObj.Accounts.Item(Format(sAcctID)).RemoveTransaction(Format(sTransID))
+                    GlobalObj.Accounts.Item(Format(iAcctID)).RemoveTransaction(Format(iTransID))
 
-                    Me.DeleteTransFromDatabase(sAcctID, sTransID)
+                    Me.DeleteTransFromDatabase(iAcctID, iTransID)
                 Catch
 
                 End Try

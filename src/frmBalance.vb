@@ -47,8 +47,8 @@ Public Class frmBalance
 
             UpdateGraph()
         Else
-            Dim Label1 As New Label
-            With Label1
+            Dim lblAccount As New Label
+            With lblAccount
                 .Parent = Me
                 .Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
                 .Left = comAccounts.Left

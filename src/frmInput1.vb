@@ -158,7 +158,7 @@ Public Class frmInput1
 
     End Sub
 
-    Private Sub frmBanks_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmInput1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim tBankList As Banks
         Dim tCategoryList As Categories
         Dim tcheckedListBox As CheckedListBox
@@ -353,7 +353,7 @@ Public Class frmInput1
 
 #Region "delete"
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim tAccColNo As Integer
+        Dim tNumTransactions As Integer
         Dim tAccountName As String
         Dim tMessage As String
         Dim tTitle As String
@@ -375,16 +375,16 @@ Public Class frmInput1
                 tMessage = "Are you sure you want to delete category '" & GlobalObj.Categories(Format(lstEntries.SelectedValue, "")).Title & "'?"
                 tTitle = "Delete Category?"
             Case FormType.Accounts
-                tAccColNo = GlobalObj.Accounts(Format(lstEntries.SelectedValue, "")).TransactionCount
+                tNumTransactions = GlobalObj.Accounts(Format(lstEntries.SelectedValue, "")).TransactionCount
                 tAccountName = GlobalObj.Accounts(Format(lstEntries.SelectedValue, "")).Title
                 ' Only the wording changes with the count: no mention for 0, singular for 1.
-                Select Case tAccColNo
+                Select Case tNumTransactions
                     Case 0
                         tMessage = "Are you sure you want to delete account '" & tAccountName & "'?"
                     Case 1
                         tMessage = "This account has 1 related transaction." & vbNewLine & vbNewLine & "Are you sure you want to delete account '" & tAccountName & "' and associated transaction?"
                     Case Else
-                        tMessage = "This account has " & tAccColNo & " related transaction(s)." & vbNewLine & vbNewLine & "Are you sure you want to delete account '" & tAccountName & "' and associated transactions?"
+                        tMessage = "This account has " & tNumTransactions & " related transaction(s)." & vbNewLine & vbNewLine & "Are you sure you want to delete account '" & tAccountName & "' and associated transactions?"
                 End Select
                 tTitle = "Delete Account?"
             Case FormType.CatGroups
@@ -993,11 +993,11 @@ Public Class frmInput1
         Return -1
     End Function
     Private Function ReturnCatLinkArray() As Array
-        Dim t() As Integer
+        Dim tCatLinkIDs() As Integer
         Dim i As Integer
         Dim j As Integer
-        ' Returns Nothing both for an empty list and when no category is ticked, since t is never
-        ' dimensioned then.
+        ' Returns Nothing both for an empty list and when no category is ticked, since tCatLinkIDs
+        ' is never dimensioned then.
         If lstCategories.Items.Count <= 0 Then
             Return Nothing
         End If
@@ -1007,11 +1007,11 @@ Public Class frmInput1
                 j += 1
                 ' Grows by one per ticked item; ticks at positions 0 and 3 give a two-element
                 ' array of their category IDs.
-                ReDim Preserve t(j)
-                t(j) = CType(CType(Me.lstCategories.Items.Item(i), Category).CategoryID, Integer)
+                ReDim Preserve tCatLinkIDs(j)
+                tCatLinkIDs(j) = CType(CType(Me.lstCategories.Items.Item(i), Category).CategoryID, Integer)
             End If
         Next i
-        Return t
+        Return tCatLinkIDs
     End Function
     Private Sub form_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' The panel layout is computed once in New from the form size and then follows the

@@ -146,11 +146,11 @@ Partial Public Class frmRegularEntry
             .DataSource = GlobalObj.Accounts
             .SelectedIndex = 0
         End With
-        Dim TMP As Accounts = GlobalObj.Accounts.getAccountsOnlyObj
+        Dim tmpAccounts As Accounts = GlobalObj.Accounts.getAccountsOnlyObj
         With comAccountEx
             .DisplayMember = "Title"
             .ValueMember = "AccountID"
-            .DataSource = TMP
+            .DataSource = tmpAccounts
             .SelectedIndex = 0
         End With
         With comFrequency

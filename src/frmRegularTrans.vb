@@ -334,7 +334,7 @@ Public Class frmRegularTrans
 
     Private Sub CheckButtonStatus()
         Dim i As Integer
-        Dim sItemsSelected As Object = 0
+        Dim iItemsSelected As Integer = 0
         Dim iTickedRow As Integer
 
         ' Any error while counting stops the count at the rows counted so far, and the buttons are
@@ -342,19 +342,19 @@ Public Class frmRegularTrans
         Try
             For i = 0 To CType(Me.DataGrid1.DataSource, DataTable).DefaultView.Count - 1
                 If Me.getRowSelect(i) Then
-                    sItemsSelected = sItemsSelected + CObj(1)
+                    iItemsSelected += 1
                     iTickedRow = i
                 End If
             Next
         Catch
         End Try
         ' Edit and Delete act on the current row, so a single tick makes its row the current one.
-        If sItemsSelected = CObj(1) Then Me.DataGrid1.CurrentRowIndex = iTickedRow
+        If iItemsSelected = 1 Then Me.DataGrid1.CurrentRowIndex = iTickedRow
 
         ' Enter works on one or more ticked rows; Delete and Edit need exactly one.
-        Me.btnEnter.Enabled = (sItemsSelected > CObj(0))
-        Me.btnDelete.Enabled = (sItemsSelected = CObj(1))
-        Me.btnEdit.Enabled = (sItemsSelected = CObj(1))
+        Me.btnEnter.Enabled = (iItemsSelected > 0)
+        Me.btnDelete.Enabled = (iItemsSelected = 1)
+        Me.btnEdit.Enabled = (iItemsSelected = 1)
 
     End Sub
 

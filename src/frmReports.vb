@@ -211,9 +211,9 @@ Public Class frmReports
         If Not AtLeastOneCheckedItem(WarnIfNotEnoughCheckedItems) Then Exit Sub
 
         MyZedPieChart1.Visible = True
-        Dim LpArgs As Integer
+        Dim lp As Integer
         ' Only one direction is charted at a time, chosen by the radio buttons.
-        Dim Ize As Byte = IIf(radioWithdrawals.Checked, TransType.WithdrawalsOnly, TransType.DepositsOnly)
+        Dim ChartTransType As Byte = IIf(radioWithdrawals.Checked, TransType.WithdrawalsOnly, TransType.DepositsOnly)
 
         Dim TotalSlices As Integer
         Dim lst As Object
@@ -233,7 +233,7 @@ Public Class frmReports
                         .AddSliceValue( _
                             GlobalObj.Accounts.getCategoryTotal( _
                                 GlobalObj.Categories(lstList.Items.IndexOf(lst)).CategoryID, _
-                                Ize, _
+                                ChartTransType, _
                                 mStartDate, _
                                 mEndDate), _
                             GlobalObj.Categories(lstList.Items.IndexOf(lst)).Title)
@@ -242,7 +242,7 @@ Public Class frmReports
                         .AddSliceValue( _
                             GlobalObj.Accounts.getCatGroupTotal( _
                                 GlobalObj.CatGroups(lstList.Items.IndexOf(lst)).CatGroupID, _
-                                Ize, _
+                                ChartTransType, _
                                 mStartDate, _
                                 mEndDate), _
                             GlobalObj.CatGroups(lstList.Items.IndexOf(lst)).Title)
@@ -251,7 +251,7 @@ Public Class frmReports
                         GraphTitle = "Accounts"
                         .AddSliceValue( _
                             GlobalObj.Accounts(lstList.Items.IndexOf(lst)).getTotalAmount( _
-                                Ize, _
+                                ChartTransType, _
                                 mStartDate, _
                                 mEndDate), _
                             GlobalObj.Accounts(lstList.Items.IndexOf(lst)).Title)
@@ -293,8 +293,8 @@ Public Class frmReports
             .MyRemovePieSlices()
 
             ' getPieSlice is indexed from 1 to NumOuputSlices.
-            For LpArgs = 1 To TotalSlices
-                .MyAddPieSlice(PieValue.getPieSlice(LpArgs))
+            For lp = 1 To TotalSlices
+                .MyAddPieSlice(PieValue.getPieSlice(lp))
             Next
             .MyRedrawChart()
         End With

@@ -183,7 +183,7 @@ Public Class frmTrans
                 Exit Sub
             End If
             Note = New Note()
-            Dim iNumberCanBeDisplayed As Object = Note.NumberOfNotesThatCanBeDisplayed(frm.Width)
+            Dim iNumberCanBeDisplayed As Integer = Note.NumberOfNotesThatCanBeDisplayed(frm.Width)
             If CurrentNumDisplayNotes <> iNumberCanBeDisplayed Or ForceRedraw Then
                 'not yet done. Wipe out the chocolate, and rebuild.
                 For i = 1 To 15
@@ -719,7 +719,7 @@ Public Class frmTrans
     ''' Copies mTransObj into the edit and view controls; mTransObj must not be Nothing.
     ''' </summary>
     Private Sub UpdateFieldsFromObject()
-        Dim bytCategoryIndexResult As Integer
+        Dim iCategoryID As Integer
         With mTransObj
             EntryDate.Value = .EntryDate
             txtDateView.Text = .EntryDate.ToShortDateString
@@ -730,12 +730,12 @@ Public Class frmTrans
             ' CategoryID holds three meanings. Below zero means split, zero means no category,
             ' and above zero is a real category ID. SaveCategoryAndReturnCategoryID and
             ' btnSplit_Click keep to the same rule.
-            bytCategoryIndexResult = .CategoryID
-            If bytCategoryIndexResult < 0 Then 'Split
+            iCategoryID = .CategoryID
+            If iCategoryID < 0 Then 'Split
                 comCategory.Visible = False
                 txtCategoryView.Text = "** Multiple Split **"
                 UpdateSplitButton(True)
-            ElseIf bytCategoryIndexResult = 0 Then 'NOT Split
+            ElseIf iCategoryID = 0 Then 'NOT Split
                 comCategory.Visible = True
                 comCategory.SelectedIndex = getCategoryControlIndex(.CategoryID)
                 txtCategoryView.Text = ""
@@ -831,7 +831,7 @@ Public Class frmTrans
         Dim IsTransfer As Boolean
         Dim IsNew As Boolean
         Dim i As Integer
-        Dim TransIDFrom, TransIDTo As Integer
+        Dim AccountIDFrom, AccountIDTo As Integer
         Dim NewTransID As Integer
         Dim RelatedTransID As Integer
         Dim deleted As Boolean = False
@@ -852,8 +852,8 @@ Public Class frmTrans
         End If
         UpdateObjectFromFields()
         If IsTransfer Then
-            TransIDFrom = comboAccountID(comFrom.SelectedIndex)
-            TransIDTo = comboAccountID(comTo.SelectedIndex)
+            AccountIDFrom = comboAccountID(comFrom.SelectedIndex)
+            AccountIDTo = comboAccountID(comTo.SelectedIndex)
             ' An edited transfer is deleted from both accounts and re-added with TransactionID
             ' 0, so every saved edit gives both halves new IDs.
             If IsNew = False Then
@@ -867,7 +867,7 @@ Public Class frmTrans
             mTransObj.TransactionID = 0
             ' The saved record always lives in the From account, even if the list is showing a
             ' different account.
-            mTransObj.AccountID = TransIDFrom
+            mTransObj.AccountID = AccountIDFrom
         End If
 
         NewTransID = GlobalObj.Accounts(Format(mTransObj.AccountID, "")).AddEditTransaction(mTransObj)
@@ -876,7 +876,7 @@ Public Class frmTrans
         If IsTransfer Then
             Dim RelatedTransaction As New Transaction
             RelatedTransaction.TransactionID = 0
-            RelatedTransaction.AccountID = TransIDTo
+            RelatedTransaction.AccountID = AccountIDTo
             RelatedTransaction.EntryDate = mTransObj.EntryDate
             RelatedTransaction.Comment = mTransObj.Comment
             ' The mirror entry always starts uncleared, whatever the source's status.
@@ -886,16 +886,16 @@ Public Class frmTrans
             ' The mirror entry has the opposite sign. A 50.00 withdrawal from account A
             ' becomes +50.00 in account B, and each split amount is negated the same way.
             RelatedTransaction.Amount = mTransObj.Amount * -1
-            RelatedTransaction.TransferAccountID = TransIDFrom
+            RelatedTransaction.TransferAccountID = AccountIDFrom
             RelatedTransaction.TransferTransID = mTransObj.TransactionID
 
             For i = 0 To mTransObj.SplitCount - 1
                 RelatedTransaction.AddSplit(mTransObj.Split(i).CategoryID, mTransObj.Split(i).Amount * -1, mTransObj.Split(i).Comment)
             Next
-            RelatedTransID = GlobalObj.Accounts(Format(TransIDTo, "")).AddEditTransaction(RelatedTransaction)
+            RelatedTransID = GlobalObj.Accounts(Format(AccountIDTo, "")).AddEditTransaction(RelatedTransaction)
             mTransObj.TransferTransID = RelatedTransID
-            mTransObj.TransferAccountID = TransIDTo
-            GlobalObj.Accounts(Format(TransIDFrom, "")).AddEditTransaction(mTransObj)
+            mTransObj.TransferAccountID = AccountIDTo
+            GlobalObj.Accounts(Format(AccountIDFrom, "")).AddEditTransaction(mTransObj)
         End If
         ' A single-transaction dialog closes after saving, with OK and no save prompt, and does not
         ' reload the grid.
