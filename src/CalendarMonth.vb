@@ -329,8 +329,8 @@ Public Class CalendarMonth
 
     Private Sub UpdateDayNumbers()
         Dim iRow, iCol As Integer
-        Dim BackColour
-        Dim ForeColour
+        Dim BackColour As Color
+        Dim ForeColour As Color
         Dim iStartDayNumber, iCurrentDayNumber As Integer
         Dim iDisplayMonth, iDisplayYear As Integer
         Dim LastDayNumberOfPrevMonth As Integer
@@ -386,7 +386,7 @@ Public Class CalendarMonth
             'Setup each dayarray panel with the color and Daynumber
             For iRow = 1 To 6
                 For iCol = 1 To 7
-                    labelDayNumber(iRow, iCol).ForeColor = CType(ForeColour, Color)
+                    labelDayNumber(iRow, iCol).ForeColor = ForeColour
                     labelDayNumber(iRow, iCol).Text = Format(iCurrentDayNumber, "")
 
                     PanelDate(iRow, iCol) = DateSerial(iDisplayYear, iDisplayMonth, iCurrentDayNumber)
@@ -396,7 +396,7 @@ Public Class CalendarMonth
                     If PanelDate(iRow, iCol).Date = Now.Date Then
                         panelDayArray(iRow, iCol).BackColor = Me.mTodayBackColour
                     Else
-                        panelDayArray(iRow, iCol).BackColor = CType(BackColour, Color)
+                        panelDayArray(iRow, iCol).BackColor = BackColour
                     End If
 
                     iCurrentDayNumber += 1
@@ -548,7 +548,7 @@ Public Class CalendarMonth
         Dim iRow, iCol As Integer
         iRow = CInt((Int((PanelNumber - 1) / 7) + 1))
         iCol = CInt(PanelNumber - ((iRow - 1) * 7))
-        Return CType(PanelDate(iRow, iCol), Date)
+        Return PanelDate(iRow, iCol)
 
     End Function
 

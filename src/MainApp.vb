@@ -91,10 +91,9 @@ Public Class MainApp
     Private mMaxPasswordLength As Integer = 16
 
     Public Sub New()
-        ' RegistryValues is held as Object, so ColourScheme below is resolved late, at run time. A
-        ' misspelt member fails only when this line runs. The lookup is keyed by mTitle, which
-        ' field initialisers have already set before this body runs.
-        Dim refRegistryValues As Object = New RegistryValues(mTitle, False)
+        ' The lookup is keyed by mTitle, which field initialisers have already set before this
+        ' body runs.
+        Dim refRegistryValues As New RegistryValues(mTitle, False)
         ' Under the default Option Compare Binary these matches are case-sensitive, so "blue" or
         ' an empty value drops to Case Else.
         Select Case refRegistryValues.ColourScheme

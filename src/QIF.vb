@@ -334,7 +334,7 @@ Public Class QIF
             tempLine = fRead.ReadLine
         End While
         fRead.Close()
-        Return CType(tempArray, Array)
+        Return tempArray
     End Function
 
     ''' <summary>

@@ -478,7 +478,7 @@
 			End If
 		End While
 
-		Return CType(iFutureDates, Array)
+		Return iFutureDates
 
 	End Function
 	''' <summary>
@@ -508,7 +508,7 @@
 			End If
 		End While
 
-		Return CType(iFutureDates, Array)
+		Return iFutureDates
 
 	End Function
 	''' <summary>

@@ -59,8 +59,6 @@ Imports System.Windows.Forms
         If (index > Count - 1 Or index < 0) Then
             MsgBox("Can't remove this item")
         Else
-            Dim lTransSeriesIDToDelete As Integer
-            lTransSeriesIDToDelete = CType(List(index), RegularTransSeries).RegularTransSeriesID
             List.RemoveAt(index)
             DumpDataToDatabase()
         End If

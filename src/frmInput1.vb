@@ -553,7 +553,7 @@ Public Class frmInput1
                         End If
                     End With
                 Case FormType.Accounts
-                    tAccount = CType(CType(lstEntries.SelectedItem, Account), Account)
+                    tAccount = CType(lstEntries.SelectedItem, Account)
                     With tAccount
                         txtNameAccount.Text = .Title
                         comCurrency.SelectedIndex = FindCurrencyIndex(.CurrencyID)
@@ -571,7 +571,7 @@ Public Class frmInput1
                         comBank.SelectedIndex = tSelectedIndex
                     End With
                 Case FormType.CatGroups
-                    tCategoryGroup = CType(CType(lstEntries.SelectedItem, CatGroup), CatGroup)
+                    tCategoryGroup = CType(lstEntries.SelectedItem, CatGroup)
                     With tCategoryGroup
                         txtNameCatGroup.Text = .Title
                         txtAbbreviationCatGroup.Text = .Abbreviation
@@ -784,13 +784,13 @@ Public Class frmInput1
                 If Me.lstEntries.SelectedIndex < 0 Then
                     tAccount.AccountID = 0
                 Else
-                    tAccount.AccountID = CType(CType(lstEntries.SelectedItem, Account), Account).AccountID
+                    tAccount.AccountID = CType(lstEntries.SelectedItem, Account).AccountID
                 End If
                 If Me.comCurrency.SelectedIndex < 0 Then
                     ' 0 stands for no currency selected.
                     tAccount.CurrencyID = 0
                 Else
-                    tAccount.CurrencyID = CType(CType(comCurrency.SelectedItem, Currency), Currency).CurrencyID
+                    tAccount.CurrencyID = CType(comCurrency.SelectedItem, Currency).CurrencyID
                 End If
                 tAccount.Title = txtNameAccount.Text
                 ' Val reads the leading number and ignores the rest: "12.50abc" gives 12.5 and
@@ -1008,7 +1008,7 @@ Public Class frmInput1
                 ' Grows by one per ticked item; ticks at positions 0 and 3 give a two-element
                 ' array of their category IDs.
                 ReDim Preserve tCatLinkIDs(j)
-                tCatLinkIDs(j) = CType(CType(Me.lstCategories.Items.Item(i), Category).CategoryID, Integer)
+                tCatLinkIDs(j) = CType(Me.lstCategories.Items.Item(i), Category).CategoryID
             End If
         Next i
         Return tCatLinkIDs

@@ -177,10 +177,9 @@ Partial Public Class frmRegularEntry
     End Sub
     Private Sub comCat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles comCategoryEx.KeyDown, comCategory.KeyDown
         If e.KeyCode = Keys.Delete Then
-            Dim tmpCombo As New ComboBox
             ' One handler serves both category combos and picks the target by the sender's name.
             ' Renaming comCategory breaks this choice.
-            tmpCombo = CType(IIf(DirectCast(sender, ComboBox).Name = "comCategory", Me.comCategory, Me.comCategoryEx), Global.System.Windows.Forms.ComboBox)
+            Dim tmpCombo As ComboBox = CType(IIf(DirectCast(sender, ComboBox).Name = "comCategory", Me.comCategory, Me.comCategoryEx), ComboBox)
             ' With no selection, SelectedValue is Nothing and CInt turns it into category 0 when
             ' saved.
             tmpCombo.SelectedIndex = -1

@@ -50,7 +50,7 @@ Public Class frmRegularTrans
 
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
 
-        Dim dr As DialogResult = New DialogResult()
+        Dim dr As DialogResult
         ' 0 here, against an existing series ID in btnEdit_Click.
         Dim cFrm As New frmRegularEntry(0)
 
@@ -127,7 +127,7 @@ Public Class frmRegularTrans
         If Me.getRowIndID(Me.DataGrid1.CurrentRowIndex) > 0 Then
             'Part of series
             Dim frm As frmMessage
-            Dim dr As New DialogResult()
+            Dim dr As DialogResult
             frm = New frmMessage("Delete", _
             "Do you want to delete the whole series or just this single scheduled transaction?", _
             "Series", DialogResult.Yes, _
@@ -175,7 +175,7 @@ Public Class frmRegularTrans
     Private Sub btnEnter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnter.Click
 
         Dim ct As Transaction   'as current transactions
-        Dim dr As New DialogResult
+        Dim dr As DialogResult
         Dim frmEnterTrans As System.Windows.Forms.Form
         Dim i As Integer
         Dim blnUpdateData As Boolean = False
@@ -220,7 +220,7 @@ Public Class frmRegularTrans
     End Sub
 
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
-        Dim dr As DialogResult = New DialogResult()
+        Dim dr As DialogResult
         ' Acts on the grid's current row, which CheckButtonStatus sets to the one ticked row; the
         ' button is enabled only when exactly one row is ticked.
         Dim cFrm As New frmRegularEntry(Me.getRowSeriesID(Me.DataGrid1.CurrentRowIndex))
@@ -250,12 +250,9 @@ Public Class frmRegularTrans
 
     'Load datagrid with data and set up the style
     Private Sub LoadGrid()
-        Dim dt As New DataTable("Table1")
+        Dim dt As DataTable = GlobalObj.RegularTransSeries.CreateTransListDataSource(CurrentTableStyle, AutoCheckDate)
         Dim ts As DataGridTableStyle
         Dim dg As DataGridColumnStyle
-        Dim thisform As System.Windows.Forms.Form
-
-        dt = GlobalObj.RegularTransSeries.CreateTransListDataSource(CurrentTableStyle, AutoCheckDate)
 
         Dim dv As DataView = dt.DefaultView
         ' Rows are ordered by date, then series ID; every DefaultView index used on this form
@@ -314,8 +311,7 @@ Public Class frmRegularTrans
         End With
 
         CGrid.SetGridStyle(DataGrid1, dt, ts)
-        thisform = Me
-        CGrid.DisableAddNew(DataGrid1, thisform)
+        CGrid.DisableAddNew(DataGrid1, Me)
         DataGrid1.CaptionVisible = False
 
     End Sub

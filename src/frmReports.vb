@@ -535,7 +535,7 @@ Public Class frmReports
                 ' The opening balance is printed as a Total-type line, which fills only the
                 ' Balance column, before any transaction rows.
                 .AddText(AccountLine(Nothing, LongestCategoryTitle, TextReportLineType.Total, TotalAmount), True)
-                aAccount = GlobalObj.Accounts(Format((lAccountID)))
+                aAccount = GlobalObj.Accounts(Format(lAccountID))
                 aAccount.Transactions.Sort()
                 ' The running balance starts at the opening balance and adds every transaction,
                 ' including those before the start date, so the Balance column shows the true

@@ -307,8 +307,7 @@ Public Class frmTrans
 
         MainForm.lblCurrentPage.Text = "Transactions"
 
-        Dim tempTransObj As Transaction = New Transaction
-        With tempTransObj
+        With New Transaction
             ' The lengths come from Transaction and replace the designer's limit of 10.
             txtNumber.MaxLength = .MaximumChequeNumberSize
             txtComment.MaxLength = .MaximumCommentSize
@@ -615,8 +614,7 @@ Public Class frmTrans
     Private Sub LoadGrid()
         GlobalObj.Accounts(Format(mCurrentAccountID, "")).Transactions.Sort()
         Dim aGridColumnStyle As DataGridColumnStyle
-        Dim aDataTable As DataTable = New DataTable("Table1")
-        aDataTable = GlobalObj.Accounts(Format(mCurrentAccountID, "")).CreateTransListDataSource(CurrentTableStyle)
+        Dim aDataTable As DataTable = GlobalObj.Accounts(Format(mCurrentAccountID, "")).CreateTransListDataSource(CurrentTableStyle)
         Dim aDataView As DataView = aDataTable.DefaultView
         ' Mono's grid keeps the row numbers selected in the table it showed before.
         If Not IsNothing(DataGrid1.DataSource) Then Call UnselectAllDataGridRows()
@@ -834,7 +832,6 @@ Public Class frmTrans
         Dim AccountIDFrom, AccountIDTo As Integer
         Dim NewTransID As Integer
         Dim RelatedTransID As Integer
-        Dim deleted As Boolean = False
         If OKtoSaveTrans() = False Then Exit Sub
         IsTransfer = chkTransfer.Checked
         IsNew = (mTransObj.TransactionID = 0)

@@ -31,8 +31,6 @@ Module modMain
 
 		Try
 			' Resize the columns to set their widths to occupy the width of the actual grid display
-			Dim dt As New DataTable 'the variable dt is not being used
-
 			Dim j As Integer, nc As Integer = 0
 			If TypeOf (dg.DataSource) Is DataSet _
 			 Then
@@ -101,7 +99,6 @@ Module modMain
 				End If
 			Next
 
-			dt = Nothing
 			nc = 0
 			j = 0
 			m = Nothing
