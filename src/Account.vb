@@ -460,7 +460,7 @@ Public Class Account
         For i = 0 To days - 1
             ' Each day runs a full BalanceOnDate from the opening balance, so the cost is days
             ' times transactions. Index i holds the balance at the end of aStartDate plus i days.
-            aBalance(i) = BalanceOnDate(DateAdd(DateInterval.Day, CDbl(i), aStartDate))
+            aBalance(i) = BalanceOnDate(DateAdd(DateInterval.Day, i, aStartDate))
         Next i
 
         Return aBalance

@@ -199,15 +199,15 @@ Public Class ContactNumbers
         mListBoxValues = New ListBoxValues
         Dim intLoopCtr As Integer
         For intLoopCtr = 0 To aEntries.GetLength(0) - 1
-            Dim lNumberType As String
-            ' The constructor takes the number first, so column 1 is stored as the number and
-            ' column 0 as the type, the same layout getContactNumsArray returns.
-            lNumberType = aEntries(intLoopCtr, 1)
             Dim lContactNumber As String
-            lContactNumber = aEntries(intLoopCtr, 0)
+            ' Column 0 holds the type and column 1 the number, the same layout
+            ' getContactNumsArray returns.
+            lContactNumber = aEntries(intLoopCtr, 1)
+            Dim lNumberType As String
+            lNumberType = aEntries(intLoopCtr, 0)
             Dim lListEntry As String
             lListEntry = aEntries(intLoopCtr, 0) & " - " & aEntries(intLoopCtr, 1)
-            Dim lListBoxValue As New ListBoxValue(lNumberType, lContactNumber, lListEntry)
+            Dim lListBoxValue As New ListBoxValue(lContactNumber, lNumberType, lListEntry)
             mListBoxValues.Add(lListBoxValue)
         Next
 
@@ -215,12 +215,12 @@ Public Class ContactNumbers
     End Sub
 
     Private Sub btnNumberDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNumberDelete.Click
-        Dim lMaxIndex As Object, lMaxCounter As Integer
+        Dim lMaxIndex As Integer, lMaxCounter As Integer
         lMaxIndex = Me.lstNumbers.Items.Count - 1
         lMaxCounter = 0
         ' One row fewer than the list. With one entry the upper bound is -1, which gives an empty
         ' table, so deleting the only entry empties the list.
-        Dim lvAllEntries(CType(lMaxIndex - 1, Integer), 1) As String
+        Dim lvAllEntries(lMaxIndex - 1, 1) As String
         Dim intLoopCtr As Integer
         If lMaxIndex > 0 Then
             lMaxCounter = 0

@@ -346,7 +346,7 @@ Module modMain
 			' There are 65 withdrawals on the current account, each -10 to -200 in steps of 10,
 			' dated within the last 300 days.
 			For i = 0 To 64
-				bDateTime = DateAdd(DateInterval.Day, CDbl(getRandomNumber(-300, 0)), Now)
+				bDateTime = DateAdd(DateInterval.Day, getRandomNumber(-300, 0), Now)
 				aDate = bDateTime.Date
 				anITR = New Transaction(1, 0, aDate, getRandomNumber(1, 20) * 10 * -1, "", "", 0, 0, 1, TransactionStatuses.Reconciled)
 				.Accounts.Item("1").Transactions.AddEditTransaction(anITR, Nothing)
@@ -354,7 +354,7 @@ Module modMain
 
 			' Thirteen wage payments of about 1889 to 2000 are made in category 22.
 			For i = 0 To 12
-				bDateTime = DateAdd(DateInterval.Day, CDbl(getRandomNumber(-300, 0)), Now)
+				bDateTime = DateAdd(DateInterval.Day, getRandomNumber(-300, 0), Now)
 				aDate = bDateTime.Date
 				anITR = New Transaction(1, 0, aDate, getRandomDecimal(1890, 2000), "", "", 0, 0, 22, TransactionStatuses.Reconciled)
 				.Accounts.Item("1").Transactions.AddEditTransaction(anITR, Nothing)
@@ -362,7 +362,7 @@ Module modMain
 
 			' Sixty-five mixed amounts of about -99 to 12 go to random categories 2 to 21.
 			For i = 0 To 64
-				bDateTime = DateAdd(DateInterval.Day, CDbl(getRandomNumber(-300, 0)), Now)
+				bDateTime = DateAdd(DateInterval.Day, getRandomNumber(-300, 0), Now)
 				aDate = bDateTime.Date
 				anITR = New Transaction(1, 0, aDate, getRandomDecimal(-99, 12), "", "", 0, 0, getRandomNumber(2, 21), TransactionStatuses.Reconciled)
 				.Accounts.Item("1").Transactions.AddEditTransaction(anITR, Nothing)
@@ -371,14 +371,14 @@ Module modMain
 			' Sixty-five savings deposits and, below, 101 investment deposits, each about 0 to
 			' 200, go to category 23.
 			For i = 0 To 64
-				bDateTime = DateAdd(DateInterval.Day, CDbl(getRandomNumber(-300, 0)), Now)
+				bDateTime = DateAdd(DateInterval.Day, getRandomNumber(-300, 0), Now)
 				aDate = bDateTime.Date
 				anITR = New Transaction(2, 0, aDate, getRandomDecimal(1, 200), "", "", 0, 0, 23, TransactionStatuses.Reconciled)
 				.Accounts.Item("2").Transactions.AddEditTransaction(anITR, Nothing)
 			Next
 
 			For i = 0 To 100
-				bDateTime = DateAdd(DateInterval.Day, CDbl(getRandomNumber(-300, 0)), Now)
+				bDateTime = DateAdd(DateInterval.Day, getRandomNumber(-300, 0), Now)
 				aDate = bDateTime.Date
 				anITR = New Transaction(3, 0, aDate, getRandomDecimal(1, 200), "", "", 0, 0, 23, TransactionStatuses.Reconciled)
 				.Accounts.Item("3").Transactions.AddEditTransaction(anITR, Nothing)
