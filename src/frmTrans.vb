@@ -223,7 +223,7 @@ Public Class frmTrans
     ''' nothing then.
     ''' </summary>
     Private CurrentlySelectedRow As Integer = -1
-    Private SelectLastRowOK As Object = True
+    Private SelectLastRowOK As Boolean = True
     Private UseRegistryDefaultAccount As Boolean = True
     Private ChangesToSave As Boolean = False
     Private comboAccountID(0) As Integer
